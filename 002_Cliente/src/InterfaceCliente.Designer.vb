@@ -1,0 +1,115 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class InterfaceCliente
+  Inherits System.Windows.Forms.Form
+
+  'Form reemplaza a Dispose para limpiar la lista de componentes.
+  <System.Diagnostics.DebuggerNonUserCode()>
+  Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+    Try
+      If disposing AndAlso components IsNot Nothing Then
+        components.Dispose()
+      End If
+    Finally
+      MyBase.Dispose(disposing)
+    End Try
+  End Sub
+
+  'Requerido por el Diseñador de Windows Forms
+  Private components As System.ComponentModel.IContainer
+
+  'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+  'Se puede modificar usando el Diseñador de Windows Forms.  
+  'No lo modifique con el editor de código.
+  <System.Diagnostics.DebuggerStepThrough()>
+  Private Sub InitializeComponent()
+    Me.components = New System.ComponentModel.Container()
+    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(InterfaceCliente))
+    Me.Inicio = New System.Windows.Forms.Timer(Me.components)
+    Me.LogTextBox = New System.Windows.Forms.TextBox()
+    Me.LabeEstado = New System.Windows.Forms.Label()
+    Me.ConectarSocket = New System.Windows.Forms.Timer(Me.components)
+    Me.Inicial2 = New System.Windows.Forms.Timer(Me.components)
+    Me.WebCam = New System.Windows.Forms.Timer(Me.components)
+    Me.GuardarConfiguracion = New System.Windows.Forms.Button()
+    Me.Button1 = New System.Windows.Forms.Button()
+    Me.SuspendLayout()
+    '
+    'Inicio
+    '
+    '
+    'LogTextBox
+    '
+    Me.LogTextBox.Location = New System.Drawing.Point(12, 41)
+    Me.LogTextBox.Multiline = True
+    Me.LogTextBox.Name = "LogTextBox"
+    Me.LogTextBox.ReadOnly = True
+    Me.LogTextBox.Size = New System.Drawing.Size(457, 229)
+    Me.LogTextBox.TabIndex = 0
+    '
+    'LabeEstado
+    '
+    Me.LabeEstado.AutoSize = True
+    Me.LabeEstado.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.LabeEstado.Location = New System.Drawing.Point(161, 11)
+    Me.LabeEstado.Name = "LabeEstado"
+    Me.LabeEstado.Size = New System.Drawing.Size(129, 20)
+    Me.LabeEstado.TabIndex = 1
+    Me.LabeEstado.Text = "Interface Grafica"
+    '
+    'ConectarSocket
+    '
+    Me.ConectarSocket.Interval = 10000
+    '
+    'Inicial2
+    '
+    '
+    'WebCam
+    '
+    Me.WebCam.Interval = 1000
+    '
+    'GuardarConfiguracion
+    '
+    Me.GuardarConfiguracion.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.GuardarConfiguracion.Location = New System.Drawing.Point(32, 276)
+    Me.GuardarConfiguracion.Name = "GuardarConfiguracion"
+    Me.GuardarConfiguracion.Size = New System.Drawing.Size(182, 58)
+    Me.GuardarConfiguracion.TabIndex = 20
+    Me.GuardarConfiguracion.Text = "Configuracion"
+    Me.GuardarConfiguracion.UseVisualStyleBackColor = True
+    '
+    'Button1
+    '
+    Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.Button1.Location = New System.Drawing.Point(220, 276)
+    Me.Button1.Name = "Button1"
+    Me.Button1.Size = New System.Drawing.Size(202, 58)
+    Me.Button1.TabIndex = 21
+    Me.Button1.Text = "Interface Grafica"
+    Me.Button1.UseVisualStyleBackColor = True
+    '
+    'InterfaceCliente
+    '
+    Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+    Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+    Me.ClientSize = New System.Drawing.Size(483, 352)
+    Me.Controls.Add(Me.Button1)
+    Me.Controls.Add(Me.GuardarConfiguracion)
+    Me.Controls.Add(Me.LabeEstado)
+    Me.Controls.Add(Me.LogTextBox)
+    Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+    Me.Name = "InterfaceCliente"
+    Me.Text = "Interface Grafica"
+    Me.ResumeLayout(False)
+    Me.PerformLayout()
+
+  End Sub
+
+  Friend WithEvents Inicio As Timer
+  Friend WithEvents LogTextBox As TextBox
+  Friend WithEvents LabeEstado As Label
+  Friend WithEvents ConectarSocket As Timer
+  Friend WithEvents Inicial2 As Timer
+    Friend WithEvents WebCam As Timer
+    Friend WithEvents GuardarConfiguracion As Button
+    Friend WithEvents Button1 As Button
+End Class

@@ -1,0 +1,16 @@
+''' <summary>
+''' Shared display state, written by the command handler in InterfaceCliente.
+''' </summary>
+Module Module1
+    Public VIDEOENPROGRESO As Boolean = False
+    Public MUEBLEACTIVADO As Boolean = True
+    Public INFO As String
+    Public resetVarBeforVideo As Boolean = False
+    Public DATO1 As String
+    Public DATO2 As String
+
+    Public PLACAc As String = ""
+    Public camaraWeb As Boolean = False
+    Public VIDEO As String
+    Public BotonAyuda As Boolean = False
+End Module

@@ -1,0 +1,86 @@
+Imports System.Data.SqlClient
+Public Class Login
+    ' Boolean para definir si el usuario se logueo o no 
+    Public log As Boolean
+    Public usuariosEncontrados As Int32
+    Private Sub Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        log = False
+        InputUsuario.Text = My.Settings.usuarioPorDefecto
+        InputClave.Text = My.Settings.clavePorDefecto
+    End Sub
+    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If log = False Then
+            Application.Exit()
+        End If
+    End Sub
+    Private Sub Inicio_Click(sender As System.Object, e As System.EventArgs) Handles Inicio.Click
+        logearse()
+    End Sub
+    Sub logearse()
+
+        Dim lector As SqlDataReader
+        Dim codigo As String
+        Dim idusuario As String
+
+
+        Dim nombre As String
+        Dim nombreTipoUsuario As String
+
+        Dim usuario As String
+        Dim clave As String
+        Dim SQL As String
+        codigo = ""
+        nombre = ""
+        usuario = ""
+        clave = ""
+        idusuario = ""
+        nombreTipoUsuario = ""
+        Try
+            SQL = "Select Id,Nombres,usuario,idTipoDeUsuarios from usuarios where usuario = '" & Replace(InputUsuario.Text, "'", "''") & "' and clave =  '" & Replace(inicial.FG.Encriptar(InputClave.Text), "'", "''") & "' and activo = 1 "
+            lector = inicial.CN.datosQuery(SQL)
+
+            While lector.Read
+                codigo = lector.GetInt32(0).ToString
+                nombre = lector.GetString(1).ToString
+                usuario = lector.GetString(2).ToString
+                nombreTipoUsuario = lector.GetInt32(3).ToString
+            End While
+
+            lector.Close()
+            If usuario <> "" Then
+                inicial.Text = inicial.Text & " - " & nombre & " - " & inicial.FG.nombreTipoUsaurio(nombreTipoUsuario)
+
+                inicial.SESSIONCodigo = codigo
+                inicial.SESSIONLogin = True
+                inicial.SESSIONNombre = nombre
+                inicial.SESSIONNombreTipoDeUsario = nombreTipoUsuario
+                inicial.SESSIONNombreTipoDeUsario = inicial.FG.nombreTipoUsaurio(nombreTipoUsuario)
+                log = True
+                inicial.Visible = True
+                inicial.validarMenus(nombreTipoUsuario)
+                Me.Close()
+            Else
+                MsgBox("Usuario o clave invalida")
+            End If
+        Catch ex As Exception
+            MsgBox(" Error " & ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub InputUsuario_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles InputUsuario.KeyPress
+        If evento.KeyChar = Chr(13) Then
+            evento.Handled = True
+            SendKeys.Send("{TAB}")
+
+
+        End If
+    End Sub
+
+    Private Sub InputClave_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles InputClave.KeyPress
+        If evento.KeyChar = Chr(13) Then
+            evento.Handled = True
+            SendKeys.Send("{TAB}")
+        End If
+    End Sub
+End Class
