@@ -17,6 +17,8 @@ Public Class Autorizaciones
     End Sub
 
     Sub Buscar()
+        ' Mono's grid fails to clear its columns while the button cell just clicked is current.
+        dataGriew.CurrentCell = Nothing
         dataGriew.Columns.Clear()
 
 

@@ -13,7 +13,9 @@ Public Class Categorias
     End Sub
 
     Sub Buscar()
-        ' Clearing first keeps each search from adding another pair of button columns.
+        ' Clearing first keeps each search from adding another pair of button columns. Mono's grid
+        ' fails to clear them while the button cell just clicked is current.
+        dataGriew.CurrentCell = Nothing
         dataGriew.Columns.Clear()
         ' Doubling single quotes keeps the text inside the SQL string literal. An empty box gives
         ' '%%', which lists every category.

@@ -9,6 +9,7 @@ Public Class Monitoreo
         ' This text must match the literal checked in Buscar, which skips the camera filter when
         ' it is selected.
         Camaras.Items.Insert(0, "[Todas las Camaras]")
+        cargarCamara()
         Buscar()
         Monitor.Start()
     End Sub

@@ -212,6 +212,7 @@ Partial Class Inicial
         Me.Controls.Add(Me.LogTextBox)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "Inicial"
+        Me.ShowInTaskbar = False
         Me.Text = "Cliente"
         Me.ResumeLayout(False)
         Me.PerformLayout()

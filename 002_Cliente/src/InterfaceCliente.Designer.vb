@@ -98,6 +98,7 @@ Partial Class InterfaceCliente
     Me.Controls.Add(Me.LogTextBox)
     Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
     Me.Name = "InterfaceCliente"
+    Me.ShowInTaskbar = False
     Me.Text = "Interface Grafica"
     Me.ResumeLayout(False)
     Me.PerformLayout()

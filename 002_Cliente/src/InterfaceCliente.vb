@@ -269,8 +269,11 @@ Public Class InterfaceCliente
   ''' relative, so it resolves against the working directory.
   ''' </summary>
   Private Sub Form1_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-    Tray.Visible = False
-    llamarBAT()
+    Try
+      Tray.Visible = False
+      llamarBAT()
+    Catch ex As Exception
+    End Try
   End Sub
   Public ComHandle As Short = 0
   Public nollamarBAT As Boolean = False

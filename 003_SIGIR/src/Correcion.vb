@@ -395,7 +395,7 @@ Public Class Correcion
             ext = "2"
         End If
         Try
-            Dim uri As String = ftp_server + "/cambiarPlaca.php?nombre=" & placa2 & " &nombreAnterior=" & placa1 & "&tipo=" & ext
+            Dim uri As String = ftp_server + "/cambiarPlaca.php?nombre=" & placa2 & "&nombreAnterior=" & placa1 & "&tipo=" & ext
 
             Dim req As System.Net.WebRequest
             Dim rsp As System.Net.WebResponse

@@ -9,7 +9,7 @@ Public Class Login
         InputClave.Text = My.Settings.clavePorDefecto
     End Sub
     Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If log = False Then
+        If log = False And e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub

@@ -10,6 +10,8 @@ Public Class Usuarios
         Buscar()
     End Sub
     Sub Buscar()
+        ' Mono's grid fails to clear its columns while the button cell just clicked is current.
+        dataGriewUsuarios.CurrentCell = Nothing
         dataGriewUsuarios.Columns.Clear()
         SQL = "SELECT usuarios.Id, usuarios.nombres,usuarios.usuario,TiposDeUsuarios.nombre as Tipo, " & vbCrLf &
 "CASE WHEN  usuarios.activo = '1'  THEN 'Activo' ELSE 'Inactivo' END  AS Estado    " & vbCrLf &

@@ -35,10 +35,12 @@ Public Class conexion
         Return f
     End Function
 
-    Function DataTableQuery(SQL As String) As DataTable
+    'Los parametros opcionales llevan los valores de las consultas nuevas (SqlParameter)
+    Function DataTableQuery(SQL As String, ParamArray parametros() As SqlParameter) As DataTable
         Dim LocalDataTable As New DataTable
         Try
             sqlA = New SqlDataAdapter(SQL, cnDB)
+            sqlA.SelectCommand.Parameters.AddRange(parametros)
             sqlA.Fill(LocalDataTable)
         Catch ex As Exception
             MsgBox(" Error SQL1: " & ex.Message & " " & SQL)
@@ -47,9 +49,10 @@ Public Class conexion
         Return LocalDataTable
     End Function
 
-    Function datosQuery(SQL As String) As SqlDataReader
+    Function datosQuery(SQL As String, ParamArray parametros() As SqlParameter) As SqlDataReader
         Try
             cmDB = New SqlCommand(SQL, cnDB)
+            cmDB.Parameters.AddRange(parametros)
         Catch ex As Exception
             MsgBox("Error SQL2:" & ex.Message.ToString & " " & SQL)
         End Try
@@ -67,10 +70,11 @@ Public Class conexion
         Return CInt(cmDB.ExecuteScalar)
 
     End Function
-    Function runQuery(SQL As String) As Boolean
+    Function runQuery(SQL As String, ParamArray parametros() As SqlParameter) As Boolean
         Dim run As Boolean = False
         Try
             cmDB = New SqlCommand(SQL, cnDB)
+            cmDB.Parameters.AddRange(parametros)
             cmDB.ExecuteNonQuery()
             run = True
         Catch ex As Exception

@@ -112,8 +112,9 @@ Public Class inicial
     End Sub
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing the main form ends the whole application, including any open child forms.
-        Application.Exit()
+        ' Closing the main form ends the whole application, including any open child forms. When
+        ' Application.Exit is what closes it, calling it again would re-enter it without end.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub ConfiguracionToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ConfiguracionToolStripMenuItem1.Click

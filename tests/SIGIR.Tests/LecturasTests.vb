@@ -1,0 +1,95 @@
+Public Class LecturasTests
+    ' The row of the grid whose first column is the plate, with the given direction when asked.
+    Private Function Fila(grilla As DataGridView, placa As String, Optional sentido As String = Nothing) As Integer
+        Return grilla.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = placa And (sentido Is Nothing OrElse r.Cells(2).Value.ToString = sentido)).Index
+    End Function
+
+    Private Function Existe(ruta As String) As Boolean
+        Try
+            Call New Net.WebClient().DownloadData(URLImagenes & ruta)
+            Return True
+        Catch ex As Net.WebException
+            Return False
+        End Try
+    End Function
+
+    <Fact>
+    Sub Monitoreo_filtra_por_camara_cada_5_segundos_y_muestra_las_tres_fotos()
+        Iniciar()
+        Dim f = Formas.Monitoreo
+        f.Show()
+        Assert.Equal({"[Todas las Camaras]", "Entrada", "Salida"}, f.Camaras.Items.Cast(Of String).Take(3))
+        Assert.Equal(5000, f.Monitor.Interval)
+        Dim fechas = Columna(f.dataGriew, 3).Select(Function(t) Date.Parse(t)).ToList()
+        Assert.Equal(fechas.OrderByDescending(Function(d) d), fechas)
+
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "GHK321"))
+        Assert.All({f.PictureBox1, f.PictureBox2, f.PictureBox3}, Sub(p) Assert.NotNull(p.Image))
+        f.Camaras.SelectedIndex = 2
+        Assert.Equal({"Salida"}, Columna(f.dataGriew, 1).Distinct())
+    End Sub
+
+    <Fact>
+    Sub Correcion_Enter_en_la_placa_sin_cambios_la_marca_procesada()
+        Iniciar()
+        Dim f = Formas.Correcion
+        f.Show()
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "GHK321"))
+        Assert.Equal("GHK321", f.PlacaLeida.Text)
+        Assert.Equal(640, f.General.Image.Width)
+        Assert.Equal(New Drawing.Size(270, 110), f.placaPB.Image.Size)
+        Enter(f.PlacaLeida)
+        Assert.DoesNotContain("GHK321", Columna(f.dataGriew, 0))
+    End Sub
+
+    <Fact>
+    Sub Correcion_placa_corregida_a_una_existente_mueve_la_foto_y_une_la_lectura()
+        Iniciar()
+        Dim f = Formas.Correcion
+        f.Show()
+        Dim antes = Columna(f.dataGriew, 0).Where(Function(p) p = "ABC123").Count()
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "DEF456", "Ingreso"))
+        f.PlacaLeida.Text = "ABC123"
+        Enter(f.PlacaLeida)
+        Assert.DoesNotContain("DEF456", Columna(f.dataGriew, 0))
+        Assert.Equal(antes + 1, Columna(f.dataGriew, 0).Where(Function(p) p = "ABC123").Count())
+        Assert.False(Existe("/fotosANPR/D/DE/DEF/DEF456-1.jpg"))
+    End Sub
+
+    <Fact>
+    Sub Correcion_placa_corregida_a_una_nueva_mueve_la_foto_y_la_marca_procesada()
+        Iniciar()
+        Dim f = Formas.Correcion
+        f.Show()
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "ABC123", "Salida"))
+        f.PlacaLeida.Text = "NUL777"
+        Enter(f.PlacaLeida)
+        Assert.DoesNotContain("Salida", f.dataGriew.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(0).Value.ToString = "ABC123").Select(Function(r) r.Cells(2).Value.ToString))
+        Assert.True(Existe("/fotosANPR/N/NU/NUL-/NUL777-2.jpg"))
+        Assert.False(Existe("/fotosANPR/A/AB/ABC/ABC123-2.jpg"))
+    End Sub
+
+    <Fact>
+    Sub Correcion_sin_foto_muestra_nodiponible_y_no_cambia_la_placa()
+        Iniciar()
+        Dim f = Formas.Correcion
+        f.Show()
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "XYZ789"))
+        Assert.Equal(320, f.General.Image.Width)
+        f.PlacaLeida.Text = "XYZ780"
+        Assert.Equal({"Error con el servidor de Archivos, no se puede cambiar el nombre a la foto"}, Mensajes(Sub() Enter(f.PlacaLeida)))
+        Assert.Contains("XYZ789", Columna(f.dataGriew, 0))
+    End Sub
+
+    <Fact>
+    Sub Categorizar_asigna_la_categoria_y_la_placa_sale_de_la_lista()
+        Dim principal = Iniciar()
+        Dim f = Formas.Categorizar
+        f.Show()
+        Dim placa = f.dataGriew.Rows(0).Cells(1).Value.ToString
+        f.Categoria.SelectedIndex = 1
+        f.Guardar.PerformClick()
+        Assert.DoesNotContain(placa, Columna(f.dataGriew, 1))
+        Assert.Equal(2, principal.CN.cuentaQuery("select IdCategoria from Placas where placa = '" & placa & "'"))
+    End Sub
+End Class
