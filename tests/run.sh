@@ -5,14 +5,13 @@
 set -u
 cd "$(dirname "$0")/.."
 export PUERTO_SQL=14333 PUERTO_IMAGENES=18083 MONO_IOMAP=all
+pids=""
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 & export DISPLAY=:98
+  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 & pids=$! && export DISPLAY=:98
 fi
-parar() { pkill -f "stubs/sqlserver/sqlserver.py $PUERTO_SQL"; pkill -f "stubs/imageserver/imageserver.py $PUERTO_IMAGENES"; }
-parar
-python3 stubs/sqlserver/sqlserver.py $PUERTO_SQL >/tmp/pruebas-sql.log 2>&1 &
-python3 stubs/imageserver/imageserver.py $PUERTO_IMAGENES >/tmp/pruebas-imagenes.log 2>&1 &
-trap 'parar; kill $(jobs -p) 2>/dev/null' EXIT
+python3 stubs/sqlserver/sqlserver.py $PUERTO_SQL >/tmp/pruebas-sql.log 2>&1 & pids="$pids $!"
+python3 stubs/imageserver/imageserver.py $PUERTO_IMAGENES >/tmp/pruebas-imagenes.log 2>&1 & pids="$pids $!"
+trap 'kill $pids 2>/dev/null' EXIT
 for p in 002_Cliente/InterfaceCliente/InterfaceCliente.vbproj tests/SIGIR.Tests tests/Cliente.Tests; do
   dotnet build -nologo -v q "$p" || { echo "0 passed, 1 failed"; exit 1; }
 done

@@ -24,6 +24,7 @@ Public Class Cliente
     End Sub
 
     Public Sub EnviarDatos(datos As String)
+        If conexion Is Nothing OrElse Not conexion.Connected Then Return
         Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(datos)
         conexion.GetStream().Write(bytes, 0, bytes.Length)
     End Sub

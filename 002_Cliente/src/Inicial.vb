@@ -1159,15 +1159,18 @@ Public Class Inicial
                                 Else
 
                                     MerrD = "Error escribiendo tarejta  S6 " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                    errD = True
                                 End If
 
                             Else
 
                                 MerrD = "Error escribiendo tarejta  S5 " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                errD = True
                             End If
 
                         Else
                             MerrD = "Error check Password  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                            errD = True
                         End If
 
                     Else

@@ -441,4 +441,8 @@ Public Class Correcion
         ActualizarPlaca()
 
     End Sub
+
+    Private Sub Camaras_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Camaras.SelectedIndexChanged
+        Buscar()
+    End Sub
 End Class

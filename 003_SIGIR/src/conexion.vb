@@ -35,7 +35,7 @@ Public Class conexion
         Return f
     End Function
 
-    'Los parametros opcionales llevan los valores de las consultas nuevas (SqlParameter)
+    'Los parametros opcionales llevan los valores de la consulta (SqlParameter)
     Function DataTableQuery(SQL As String, ParamArray parametros() As SqlParameter) As DataTable
         Dim LocalDataTable As New DataTable
         Try

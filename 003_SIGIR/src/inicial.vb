@@ -52,8 +52,8 @@ Public Class inicial
         SESSIONNombreTipoDeUsario = ""
 
         ' The main form stays hidden during startup; only Login or Configuracion is shown from
-        ' here.
-        Me.Visible = False
+        ' here. The hide is queued because a form cannot hide itself while Load shows it.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
         FG = New funciones
         CN = New conexion

@@ -1,6 +1,7 @@
 # Stand-in for the outside image web server (inicial.URLImagenes), used only to run/test this
-# program here. It serves a working copy of the blank demo photos in ./fotos and answers
-# cambiarPlaca.php by renaming a photo in that copy; the files in ./fotos are never changed.
+# program here. It serves a working copy of the demo photos in ./fotos (grey, each showing its
+# number and plate, e.g. "F1 ABC123") and answers cambiarPlaca.php by renaming a photo in that
+# copy; the files in ./fotos are never changed.
 #   Monitoreo:  /<yyyyMMdd>/<placa>-1.jpg, -2.jpg, -3.jpg
 #   Correcion:  /fotosANPR/<A>/<AB>/<PlacasReservadas(ABC)>/<placa>-<1 Ingreso|2 Salida>.jpg
 # XYZ789 deliberately has no Correcion photo, so the program shows its "not available" image.

@@ -4,6 +4,8 @@
 # the SQL to an in-memory SQLite database built at start from 003_SIGIR/SIGIR.sql and demo.sql.
 # T-SQL that SQLite lacks is translated: SELECT TOP n (-> LIMIT n), GETDATE() (a function),
 # IDENTITY(1,1) (-> INTEGER PRIMARY KEY); NVARCHAR columns compare without case (COLLATE NOCASE).
+# Tables keyed by INT/BIGINT are WITHOUT ROWID, so that, as in SQL Server, a read without ORDER BY
+# gives their rows in key order.
 # DATETIME columns keep ISO text: triggers turn written date text ('12/14/2026 8:00:00 AM',
 # '14/12/2026 08:00:00', ISO) into it, and reads give DATETIME values.
 # Usage: python3 sqlserver.py [port]   (default 1433, on 127.0.0.1)
@@ -88,6 +90,7 @@ def abrir_base():
     esquema = re.sub(r'\bINT\s+IDENTITY\s*\(\s*1\s*,\s*1\s*\)', 'INTEGER', esquema, flags=re.I)
     esquema = re.sub(r'\bNVARCHAR\s*\(\s*\d+\s*\)', r'\g<0> COLLATE NOCASE', esquema, flags=re.I)
     esquema = re.sub(r'^\s*GO\s*$', '', esquema, flags=re.I | re.M)
+    esquema = re.sub(r'(\bCREATE\s+TABLE\b[^;]*\b(?:BIG)?INT\s+PRIMARY\s+KEY[^;]*\))', r'\1 WITHOUT ROWID', esquema, flags=re.I)
     db.executescript(esquema)
     tipos = {}
     for (tabla,) in db.execute("SELECT name FROM sqlite_master WHERE type = 'table'").fetchall():
@@ -95,6 +98,7 @@ def abrir_base():
         for c in columnas:
             tipos.setdefault(c[1].lower(), TIPO_DECLARADO.get(re.split(r'[ (]', c[2].upper())[0], 'nv'))
         fechas = [c[1] for c in columnas if c[2].upper() == 'DATETIME']
+        clave = next(c[1] for c in columnas if c[5] == 1)
         if not fechas:
             continue
         malas = ' OR '.join('(NEW.%s IS NOT NULL AND sigir_fecha(NEW.%s) IS NULL)' % (c, c) for c in fechas)
@@ -102,8 +106,8 @@ def abrir_base():
         for evento in ('INSERT', 'UPDATE'):
             db.execute('CREATE TRIGGER "%s_fechas_%s" AFTER %s ON "%s" BEGIN '
                        "SELECT RAISE(ABORT, '%s') WHERE %s; "
-                       'UPDATE "%s" SET %s WHERE rowid = NEW.rowid; END'
-                       % (tabla, evento, evento, tabla, ERROR_FECHA, malas, tabla, poner))
+                       'UPDATE "%s" SET %s WHERE %s = NEW.%s; END'
+                       % (tabla, evento, evento, tabla, ERROR_FECHA, malas, tabla, poner, clave, clave))
     with open(DEMO, encoding='utf-8-sig') as f:
         db.executescript(f.read())
     return db, tipos
@@ -130,15 +134,6 @@ def ejecutar(sql, parametros):
             filas = cur.fetchall()
             return [d[0] for d in cur.description], filas, len(filas)
         return None, [], cur.rowcount
-
-
-class Parametros(dict):
-    """Parameter name (without @) -> value; SQL Server's parameter names ignore case."""
-    def __missing__(self, clave):
-        for k, v in self.items():
-            if k.lower() == clave.lower():
-                return v
-        raise KeyError(clave)
 
 
 # ---- TDS tokens ----------------------------------------------------------------------------
@@ -178,17 +173,16 @@ def tipo_columna(nombre, valores):
     if isinstance(v, Grande):
         return 'i8'
     if isinstance(v, int):
-        grande = any(isinstance(x, int) and not -2**31 <= x < 2**31 for x in valores)
-        return 'i8' if grande else 'i4'
+        return 'i4'
     if isinstance(v, float):
         return 'f8'
     if isinstance(v, datetime.datetime):
         return 'dt'
-    return 'nvmax' if any(x is not None and len(str(x)) > 4000 for x in valores) else 'nv'
+    return 'nv'
 
 
 METADATOS = {'i4': b'\x26\x04', 'i8': b'\x26\x08', 'f8': b'\x6D\x08', 'dt': b'\x6F\x08',
-             'nv': b'\xE7\x40\x1F' + COLACION, 'nvmax': b'\xE7\xFF\xFF' + COLACION}
+             'nv': b'\xE7\x40\x1F' + COLACION}
 
 
 def valor_tds(t, v):
@@ -197,11 +191,6 @@ def valor_tds(t, v):
             return b'\xFF\xFF'
         d = str(v).encode('utf-16-le')
         return struct.pack('<H', len(d)) + d
-    if t == 'nvmax':
-        if v is None:
-            return b'\xFF' * 8
-        d = str(v).encode('utf-16-le')
-        return struct.pack('<QI', len(d), len(d)) + d + b'\0\0\0\0'
     if v is None:
         return b'\x00'
     if t == 'i4':
@@ -254,59 +243,24 @@ class Lector:
     def texto(self, n):
         return self.bytes(2 * n).decode('utf-16-le')
 
-    def plp(self):
-        if self.num('Q') == 0xFFFFFFFFFFFFFFFF:
-            return None
-        partes = []
-        while True:
-            n = self.num('I')
-            if n == 0:
-                return b''.join(partes)
-            partes.append(self.bytes(n))
-
     def parametro(self):
         """TYPE_INFO and value of one RPC parameter -> Python value for SQLite."""
         t = self.num('B')
-        if t in (0x26, 0x68, 0x6D, 0x6F):              # INTN BITN FLTN DATETIMN
+        if t in (0x26, 0x6D, 0x6F):                    # INTN FLTN DATETIMN
             self.num('B')
             b = self.bytes(self.num('B'))
             if not b:
                 return None
-            if t in (0x26, 0x68):
-                return int.from_bytes(b, 'little', signed=t == 0x26)
+            if t == 0x26:
+                return int.from_bytes(b, 'little', signed=True)
             if t == 0x6D:
-                return struct.unpack('<d' if len(b) == 8 else '<f', b)[0]
-            if len(b) == 4:                              # smalldatetime: days, minutes
-                dias, minutos = struct.unpack('<HH', b)
-                return BASE_1900 + datetime.timedelta(days=dias, minutes=minutos)
+                return struct.unpack('<d', b)[0]
             dias, tics = struct.unpack('<iI', b)
             return BASE_1900 + datetime.timedelta(days=dias, milliseconds=round(tics * 10 / 3))
-        if t in (0x6A, 0x6C):                            # DECIMALN NUMERICN
-            self.num('B'), self.num('B')
-            escala = self.num('B')
-            b = self.bytes(self.num('B'))
-            if not b:
-                return None
-            v = int.from_bytes(b[1:], 'little') / 10 ** escala
-            return v if b[0] else -v
-        if t in (0x28, 0x2A):                            # DATEN DATETIME2N
-            escala = self.num('B') if t == 0x2A else 0
-            b = self.bytes(self.num('B'))
-            if not b:
-                return None
-            dias = int.from_bytes(b[-3:], 'little')
-            hora = int.from_bytes(b[:-3], 'little') / 10 ** escala
-            return datetime.datetime(1, 1, 1) + datetime.timedelta(days=dias, seconds=hora)
-        if t in (0xE7, 0xEF, 0xA7, 0xAF, 0x63, 0x23):   # NVARCHAR NCHAR VARCHAR CHAR NTEXT TEXT
-            ancho = 'I' if t in (0x63, 0x23) else 'H'       # NTEXT/TEXT lengths take 4 bytes
-            largo = self.num(ancho)
-            self.bytes(5)                                # collation
-            if ancho == 'H' and largo == 0xFFFF:         # nvarchar(max): PLP chunks
-                b = self.plp()
-            else:
-                n = self.num(ancho)
-                b = None if n in (0xFFFF, 0xFFFFFFFF) else self.bytes(n)
-            return None if b is None else b.decode('utf-16-le' if t in (0xE7, 0xEF, 0x63) else 'cp1252')
+        if t == 0xE7:                                    # NVARCHAR
+            self.bytes(7)                                # maximum length, collation
+            n = self.num('H')
+            return None if n == 0xFFFF else self.bytes(n).decode('utf-16-le')
         raise ValueError('Tipo de parametro TDS 0x%02X no soportado por el sustituto' % t)
 
 
@@ -379,7 +333,7 @@ class Sesion(socketserver.BaseRequestHandler):
             valores.append((pnombre, r.parametro()))
         if nombre.lower().split('.')[-1] != 'sp_executesql' or not valores:
             return error("Could not find stored procedure '%s'." % nombre, 2812) + hecho(0xFE, 0x02, 0xE0)
-        parametros = Parametros()
+        parametros = {}
         for pnombre, v in valores[2:]:
             if isinstance(v, datetime.datetime):
                 v = texto_fecha(v)

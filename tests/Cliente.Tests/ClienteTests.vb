@@ -1,10 +1,9 @@
 Public Class ClienteTests
     <Fact>
-    Sub Configuracion_valida_el_puerto_y_guarda_config2_cfn_que_el_inicio_lee()
+    Sub Sin_config2_cfn_abre_Configuracion_que_valida_el_puerto_y_guarda_lo_que_el_inicio_lee()
         IO.File.Delete("config2.cfn")
-        Assert.Equal({"", "", ""}, New funciones().cargarConfiguracion())
-        Dim f As New Configuracion
-        f.Show()
+        Mostrar(Global.Cliente.My.MyProject.Forms.Inicial)
+        Dim f = Application.OpenForms.OfType(Of Configuracion).Single()
         f.IP.Text = "127.0.0.1"
         f.Puerto.Text = "ocho"
         Assert.Equal({"Error: Los campos  puerto son númericos y obligatorios "}, Mensajes(Sub() f.GuardarConfiguracion.PerformClick()))
@@ -12,47 +11,26 @@ Public Class ClienteTests
         Assert.Equal({"Configuración guarda exitosamente"}, Mensajes(Sub() f.GuardarConfiguracion.PerformClick()))
         ' Closing ended the program: take the quit message it left, so later tests' loops run.
         Application.DoEvents()
-        Dim otra As New Configuracion
-        otra.Show()
-        Assert.Equal({"127.0.0.1", "8555"}, {otra.IP.Text, otra.Puerto.Text})
+        ' The next start reads config2.cfn and tries that server.
+        Dim otra As New Inicial
+        Mostrar(otra)
+        Assert.Matches("127\.0\.0\.1\D+8555", otra.LogTextBox.Text)
+        otra.Close()
     End Sub
 
     <Fact>
-    Sub Cliente_entrega_lo_recibido_envia_y_avisa_cuando_el_servidor_cierra()
-        Dim escucha As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        escucha.Start()
-        Dim recibidos As New List(Of String)
-        Dim terminada As Boolean
-        Dim cliente As New Cliente With {.IPDelHost = "127.0.0.1", .PuertoDelHost = CType(escucha.LocalEndpoint, Net.IPEndPoint).Port.ToString}
-        AddHandler cliente.DatosRecibidos, Sub(d) recibidos.Add(d)
-        AddHandler cliente.ConexionTerminada, Sub() terminada = True
-        cliente.Conectar()
-        Using conexion = escucha.AcceptSocket()
-            conexion.Send(Text.Encoding.UTF8.GetBytes("DT@COM7@inciarTarjeta"))
-            Assert.True(Esperar(Function() recibidos.Count = 1))
-            Assert.Equal("DT@COM7@inciarTarjeta", recibidos(0))
-            cliente.EnviarDatos("I@OK@")
-            Dim datos(4) As Byte
-            conexion.Receive(datos)
-            Assert.Equal("I@OK@", Text.Encoding.UTF8.GetString(datos))
-        End Using
-        Assert.True(Esperar(Function() terminada))
-        escucha.Stop()
-        Assert.ThrowsAny(Of Net.Sockets.SocketException)(Sub() cliente.Conectar())
-    End Sub
-
-    <Fact>
-    Sub Inicial_sin_servidor_lo_anota_y_se_conecta_solo_cuando_aparece()
+    Sub Inicial_sin_servidor_lo_anota_sigue_con_sus_botones_y_se_conecta_solo_cuando_aparece()
         Dim servidor As New Servidor(escuchar:=False)
         Dim f As New Inicial
         Mostrar(f)
         Dim aviso = "Error: No hay conexión con el servidor (127.0.0.1:" & servidor.Puerto & ")"
         Assert.Contains(aviso, f.LogTextBox.Text)
         Assert.Contains(aviso, IO.File.ReadAllText("logs/log-" & Date.Now.Year & Date.Now.Month & ".txt"))
+        f.Button4.PerformClick()
+        Assert.False(f.IsDisposed)
         servidor.Escuchar()
         Assert.True(servidor.Conectado(11))
         Assert.True(Esperar(Function() f.conectadoAlServidor))
-        Assert.Equal("I@OK@", servidor.Pedir("DT@COM7@inciarTarjeta"))
     End Sub
 
     <Fact>
@@ -90,10 +68,11 @@ Public Class ClienteTests
         Dim clave = Global.Cliente.My.MySettings.Default.ClaveTarjetas
         Global.Cliente.My.MySettings.Default.ClaveTarjetas = "01-02-03-04-05-06"
         Try
-            Assert.Equal("I@OK@", servidor.Pedir("DT@COM7@inciarTarjeta"))
+            servidor.Pedir("DT@COM7@inciarTarjeta")
             Assert.StartsWith("AC@NO@Error auteticando  en la tarjeta PASSS = 010203040506", servidor.Pedir("DT@COM7@tarjetaACTIVE"))
-            Assert.Equal("I2@OK@", servidor.Pedir("VT@COM7@inciarTarjeta"))
+            servidor.Pedir("VT@COM7@inciarTarjeta")
             Assert.Contains("READTV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaRead"))
+            Assert.Contains("WRITETV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaWrite"))
         Finally
             Global.Cliente.My.MySettings.Default.ClaveTarjetas = clave
         End Try

@@ -11,12 +11,22 @@ Module Ayuda
         Return Global.SIGIR.My.MyProject.Forms
     End Function
 
-    ' Shows the main form, whose Load reads config.cfn, connects and opens Login.
-    Function Iniciar() As inicial
-        If Formas.inicial.CN Is Nothing Then
-            IO.File.WriteAllText("config.cfn", New funciones().Encriptar(CadenaSQL & "@@@@" & URLImagenes))
-            Formas.inicial.Show()
-        End If
+    ' Ends the previous run, as closing the main form does, and starts the program as it starts:
+    ' the main form's Load reads config.cfn and opens Login or Configuracion, and the message loop
+    ' then runs what Load queued.
+    Function Arrancar() As inicial
+        Application.Exit()
+        Application.DoEvents()
+        Formas.inicial.Show()
+        Application.DoEvents()
+        Return Formas.inicial
+    End Function
+
+    ' Starts with config.cfn pointing at the stand-ins and, unless told not to, logs in as admin.
+    Function Iniciar(Optional entrarComoAdmin As Boolean = True) As inicial
+        IO.File.WriteAllText("config.cfn", New funciones().Encriptar(CadenaSQL & "@@@@" & URLImagenes))
+        Arrancar()
+        If entrarComoAdmin Then Assert.Empty(Entrar("admin", "admin"))
         Return Formas.inicial
     End Function
 

@@ -2,8 +2,8 @@ Public Class GestionTests
     <Fact>
     Sub UsuariosF_crea_y_edita_un_usuario_que_entra_y_Usuarios_lo_busca_y_borra()
         Dim principal = Iniciar()
+        principal.UsauriosToolStripMenuItem.PerformClick()
         Dim lista = Formas.Usuarios
-        lista.Show()
         lista.Button2.PerformClick()
         Dim f = Formas.UsuariosF
         f.ID.Text = "diez"
@@ -41,9 +41,8 @@ Public Class GestionTests
 
     <Fact>
     Sub Camaras_lista_busca_y_borra_y_CamarasF_crea_y_edita()
-        Iniciar()
+        Iniciar().ConfiguracionToolStripMenuItem1.PerformClick()
         Dim lista = Formas.Camaras
-        lista.Show()
         Assert.Equal({"Entrada", "Salida"}, Columna(lista.dataGriew, 1).Take(2))
         lista.BotonAgregar.PerformClick()
         Assert.False(lista.Enabled)
@@ -74,9 +73,8 @@ Public Class GestionTests
 
     <Fact>
     Sub Categorias_lista_busca_y_borra_y_CategoriasF_crea_y_edita()
-        Iniciar()
+        Iniciar().CategoriasToolStripMenuItem.PerformClick()
         Dim lista = Formas.Categorias
-        lista.Show()
         Assert.Equal(3, lista.dataGriew.Rows.Count)
         lista.BotonAgregar.PerformClick()
         Dim f = Formas.CategoriasF
@@ -106,9 +104,8 @@ Public Class GestionTests
 
     <Fact>
     Sub Autorizaciones_lista_activas_y_AutorizacionesF_crea_y_edita()
-        Iniciar()
+        Iniciar().AToolStripMenuItem.PerformClick()
         Dim lista = Formas.Autorizaciones
-        lista.Show()
         Assert.Equal({"Activo"}, Columna(lista.dataGriew, 2).Distinct())
         lista.Desactivados.Checked = True
         Assert.Contains("Inactivo", Columna(lista.dataGriew, 2))

@@ -1,9 +1,11 @@
 Public Class InicioTests
     <Fact>
-    Sub Configuracion_exige_todos_los_campos_y_guarda_config_cfn_que_el_inicio_lee()
+    Sub Sin_config_cfn_abre_Configuracion_que_exige_todos_los_campos_y_guarda_lo_que_el_inicio_lee()
         IO.File.Delete("config.cfn")
+        Dim principal = Arrancar()
         Dim f = Formas.Configuracion
-        f.Show()
+        Assert.True(f.Visible)
+        Assert.False(principal.Visible)
         f.Servidor.Text = "127.0.0.1," & Environment.GetEnvironmentVariable("PUERTO_SQL")
         f.usuario.Text = "sa"
         f.Clave.Text = "x"
@@ -13,17 +15,19 @@ Public Class InicioTests
 
         f.BaseDeDatos.Text = "SIGIR"
         Assert.StartsWith("Configuración guardada", Mensajes(Sub() f.GuardarConfiguracion.PerformClick()).Single())
-        ' Closing ended the program: take the quit message it left, so later tests' loops run.
-        Application.DoEvents()
-        Dim config = New funciones().cargarConfiguracion()
-        Assert.Equal({CadenaSQL, URLImagenes}, config.Take(2))
-        Assert.True(New conexion().conectar(config(0)))
+        ' The next start reads config.cfn, connects and opens Login.
+        Arrancar()
+        Assert.True(Formas.Login.Visible)
+        Assert.Empty(Entrar("admin", "admin"))
     End Sub
 
     <Fact>
-    Sub Login_entra_con_admin_y_rechaza_una_clave_invalida()
-        Dim principal = Iniciar()
+    Sub Login_muestra_la_ventana_principal_solo_al_entrar_con_admin_y_rechaza_una_clave_invalida()
+        Dim principal = Iniciar(entrarComoAdmin:=False)
+        Assert.True(Formas.Login.Visible)
+        Assert.False(principal.Visible)
         Assert.Equal({"Usuario o clave invalida"}, Entrar("admin", "otra"))
+        Assert.False(principal.Visible)
         Assert.Empty(Entrar("admin", "admin"))
         Assert.EndsWith("SIGIR - Gestion - Administrador - Administrador", principal.Text)
         Assert.True(principal.Visible)
@@ -31,9 +35,10 @@ Public Class InicioTests
 
     <Fact>
     Sub ArchivosConfig_cifra_y_descifra_como_los_archivos_de_configuracion()
-        Iniciar()
+        Dim principal = Iniciar()
+        principal.ArchivosConfigToolStripMenuItem.PerformClick()
+        Assert.False(principal.Enabled)
         Dim f = Formas.ArchivosConfig
-        f.Show()
         f.codigo.Text = "Data Source=x@@@@http://y"
         f.Encriptar.PerformClick()
         Assert.Equal(New funciones().Encriptar("Data Source=x@@@@http://y"), f.codigo.Text)
@@ -41,6 +46,8 @@ Public Class InicioTests
         Assert.Equal("Data Source=x@@@@http://y", f.codigo.Text)
         f.codigo.Text = "hola"
         Assert.Equal({"Ya esta desencriptado"}, Mensajes(Sub() f.Desencriptar.PerformClick()))
+        f.Close()
+        Assert.True(principal.Enabled)
     End Sub
 
     <Fact>

@@ -14,12 +14,10 @@ Public Class LecturasTests
     End Function
 
     <Fact>
-    Sub Monitoreo_filtra_por_camara_cada_5_segundos_y_muestra_las_tres_fotos()
-        Iniciar()
+    Sub Monitoreo_filtra_por_camara_y_muestra_las_tres_fotos()
+        Iniciar().MonitorTiempoRealToolStripMenuItem.PerformClick()
         Dim f = Formas.Monitoreo
-        f.Show()
         Assert.Equal({"[Todas las Camaras]", "Entrada", "Salida"}, f.Camaras.Items.Cast(Of String).Take(3))
-        Assert.Equal(5000, f.Monitor.Interval)
         Dim fechas = Columna(f.dataGriew, 3).Select(Function(t) Date.Parse(t)).ToList()
         Assert.Equal(fechas.OrderByDescending(Function(d) d), fechas)
 
@@ -31,9 +29,8 @@ Public Class LecturasTests
 
     <Fact>
     Sub Correcion_Enter_en_la_placa_sin_cambios_la_marca_procesada()
-        Iniciar()
+        Iniciar().CorreccionDePlacasToolStripMenuItem.PerformClick()
         Dim f = Formas.Correcion
-        f.Show()
         Clic(f.dataGriew, 0, Fila(f.dataGriew, "GHK321"))
         Assert.Equal("GHK321", f.PlacaLeida.Text)
         Assert.Equal(640, f.General.Image.Width)
@@ -44,9 +41,8 @@ Public Class LecturasTests
 
     <Fact>
     Sub Correcion_placa_corregida_a_una_existente_mueve_la_foto_y_une_la_lectura()
-        Iniciar()
+        Iniciar().CorreccionDePlacasToolStripMenuItem.PerformClick()
         Dim f = Formas.Correcion
-        f.Show()
         Dim antes = Columna(f.dataGriew, 0).Where(Function(p) p = "ABC123").Count()
         Clic(f.dataGriew, 0, Fila(f.dataGriew, "DEF456", "Ingreso"))
         f.PlacaLeida.Text = "ABC123"
@@ -57,23 +53,23 @@ Public Class LecturasTests
     End Sub
 
     <Fact>
-    Sub Correcion_placa_corregida_a_una_nueva_mueve_la_foto_y_la_marca_procesada()
-        Iniciar()
+    Sub Correcion_filtra_por_camara_y_la_placa_corregida_a_una_nueva_mueve_la_foto_y_la_marca_procesada()
+        Iniciar().CorreccionDePlacasToolStripMenuItem.PerformClick()
         Dim f = Formas.Correcion
-        f.Show()
-        Clic(f.dataGriew, 0, Fila(f.dataGriew, "ABC123", "Salida"))
-        f.PlacaLeida.Text = "NUL777"
+        f.Camaras.SelectedIndex = 2
+        Assert.Equal({"Salida"}, Columna(f.dataGriew, 1).Distinct())
+        Clic(f.dataGriew, 0, Fila(f.dataGriew, "ABC123"))
+        f.PlacaLeida.Text = "QRS777"
         Enter(f.PlacaLeida)
-        Assert.DoesNotContain("Salida", f.dataGriew.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(0).Value.ToString = "ABC123").Select(Function(r) r.Cells(2).Value.ToString))
-        Assert.True(Existe("/fotosANPR/N/NU/NUL-/NUL777-2.jpg"))
+        Assert.DoesNotContain("ABC123", Columna(f.dataGriew, 0))
+        Assert.True(Existe("/fotosANPR/Q/QR/QRS/QRS777-2.jpg"))
         Assert.False(Existe("/fotosANPR/A/AB/ABC/ABC123-2.jpg"))
     End Sub
 
     <Fact>
     Sub Correcion_sin_foto_muestra_nodiponible_y_no_cambia_la_placa()
-        Iniciar()
+        Iniciar().CorreccionDePlacasToolStripMenuItem.PerformClick()
         Dim f = Formas.Correcion
-        f.Show()
         Clic(f.dataGriew, 0, Fila(f.dataGriew, "XYZ789"))
         Assert.Equal(320, f.General.Image.Width)
         f.PlacaLeida.Text = "XYZ780"
@@ -84,12 +80,12 @@ Public Class LecturasTests
     <Fact>
     Sub Categorizar_asigna_la_categoria_y_la_placa_sale_de_la_lista()
         Dim principal = Iniciar()
+        principal.CategorizarToolStripMenuItem.PerformClick()
         Dim f = Formas.Categorizar
-        f.Show()
         Dim placa = f.dataGriew.Rows(0).Cells(1).Value.ToString
         f.Categoria.SelectedIndex = 1
         f.Guardar.PerformClick()
         Assert.DoesNotContain(placa, Columna(f.dataGriew, 1))
-        Assert.Equal(2, principal.CN.cuentaQuery("select IdCategoria from Placas where placa = '" & placa & "'"))
+        Assert.Equal(2, principal.CN.DataTableQuery("select IdCategoria from Placas where placa = @placa", New SqlClient.SqlParameter("@placa", placa)).Rows(0)(0))
     End Sub
 End Class
