@@ -21,14 +21,17 @@ Public Class Monitoreo
         Dim id As Integer = 0
 
         Dim nombre As String = ""
-        While SQLdr.Read
-            id = SQLdr.GetInt32(0)
-            nombre = SQLdr.GetString(1)
-            ' Inserting at position id requires each id to be at most the current item count,
-            ' since index 0 is already the "all cameras" entry.
-            Camaras.Items.Insert(id, nombre)
-        End While
-        SQLdr.Close()
+        ' Finally closes the reader on the shared connection even when a row fails to read.
+        Try
+            While SQLdr.Read
+                id = SQLdr.GetInt32(0)
+                nombre = SQLdr.GetString(1)
+                ' The cameras follow the "all cameras" entry in the order read, whatever their ids.
+                Camaras.Items.Add(nombre)
+            End While
+        Finally
+            SQLdr.Close()
+        End Try
         Camaras.SelectedIndex = 0
     End Sub
 
@@ -53,7 +56,9 @@ Public Class Monitoreo
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)
+            Dim anterior = PictureBox1.Image
             PictureBox1.Image = New Bitmap(mstream)
+            If anterior IsNot Nothing Then anterior.Dispose()
         Catch ex As Exception
 
         End Try
@@ -65,7 +70,9 @@ Public Class Monitoreo
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)
+            Dim anterior = PictureBox2.Image
             PictureBox2.Image = New Bitmap(mstream)
+            If anterior IsNot Nothing Then anterior.Dispose()
         Catch ex As Exception
 
         End Try
@@ -76,7 +83,9 @@ Public Class Monitoreo
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)
+            Dim anterior = PictureBox3.Image
             PictureBox3.Image = New Bitmap(mstream)
+            If anterior IsNot Nothing Then anterior.Dispose()
         Catch ex As Exception
 
         End Try

@@ -3,8 +3,9 @@ Public Class Configuracion
     Public estado As Boolean
     Private Sub GuardarConfiguracion_Click(sender As Object, e As EventArgs) Handles GuardarConfiguracion.Click
         Dim valiadaobligatorios As Boolean = False
-        ' IsNumeric also accepts text such as "12.5" or "-1". No port range is checked here.
-        If IsNumeric(Puerto.Text) And Puerto.Text <> "" Then
+        ' The port must be a whole number from 1 to 65535.
+        Dim numeroPuerto As UShort
+        If UShort.TryParse(Puerto.Text, numeroPuerto) And numeroPuerto > 0 Then
             valiadaobligatorios = True
         End If
         If valiadaobligatorios Then

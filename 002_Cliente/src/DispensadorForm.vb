@@ -52,6 +52,9 @@ Public Class DispensadorForm
             VIDEO.URL = URL
             VIDEO.Ctlcontrols.play()
         Catch ex As Exception
+            ' Clearing videoActual makes the next tick try this video again.
+            InterfaceCliente.LOG("Error reproduciendo " & URL & ": " & ex.Message)
+            videoActual = ""
         End Try
     End Sub
     Public Sub MODIFICARTEXTO()
@@ -67,7 +70,7 @@ Public Class DispensadorForm
         If e.newState = 8 Then
 
             ' Clearing VIDEO and INFO here makes the next tick blank the screen.
-            If Module1.VIDEO = "presentacion.wmv" Or INFO = "Mueble Inactivo" Or INFO = "NO HAY CUPO" Then
+            If Module1.VIDEO = "presentacion.mp4" Or INFO = "Mueble Inactivo" Or INFO = "NO HAY CUPO" Then
                 Module1.VIDEO = "" : INFO = ""
                 LOGO.Visible = False
                 iniciaPresentacion = True
@@ -134,6 +137,7 @@ Public Class DispensadorForm
             sw.WriteLine(Str)
             sw.Close()
         Catch ex As Exception
+            InterfaceCliente.LOGE("Error: no se pudo guardar el codigo " & Str & " en codigo.txt (" & ex.Message & ")")
         End Try
     End Sub
 

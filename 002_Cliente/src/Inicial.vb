@@ -30,17 +30,19 @@ Public Class Inicial
     '' Miniciar DLCLASS
     Dim errD As Boolean = False
     ''' <summary>
-    ''' errD and MerrD are shared by every device routine. Each routine only ever sets errD to True,
-    ''' then clears it after sending its reply, so errD must be False on entry. An exception thrown
+    ''' errD and MerrD are shared by every device routine. Each routine sets errD to True on a failure,
+    ''' then clears it after sending its reply (READ_VT and WRITE_VT also before they call VT_TD or
+    ''' VT_TC), so errD must be False on entry. An exception thrown
     ''' between those points leaves it True, and the next command reports NO even when it succeeds.
     ''' </summary>
     Dim MerrD As String = ""
 
     ''' <summary>
-    ''' Both card devices share this one handle. iniciarDLL and iniciarDLL2 each overwrite it, so
-    ''' once both have started, every DT and VT command goes to whichever port was opened last.
+    ''' ComHandle is the dispenser's port (DT, set by iniciarDLL) and ComHandle2 the reader's (VT, set
+    ''' by iniciarDLL2), so starting one device leaves the other's commands on its own port.
     ''' </summary>
     Public ComHandle As Integer = 0
+    Public ComHandle2 As Integer = 0
     Public nollamarBAT As Boolean = False
     Dim esllamada As Boolean = False
 
@@ -93,9 +95,6 @@ Public Class Inicial
             End If
             If (result(2) = "tarjetaACTIVE") Then
                 AC()
-            End If
-            If (result(2) = "tarjetaERROR") Then
-                MEE()
             End If
             If (result(2) = "tarjetaERROR") Then
                 MEE()
@@ -183,10 +182,9 @@ Public Class Inicial
             Len = 0
             Type = 0
             rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-            ' Failure needs both a nonzero rc and a reply type other than 4E, so rc = 0 alone or
-            ' reply 4E alone counts as success. Hex returns uppercase digits without padding, so
-            ' every comparison must use that form.
-            If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+            ' A nonzero rc or the negative reply type 4E is a failure. Hex returns uppercase digits
+            ' without padding, so every comparison must use that form.
+            If rc <> 0 Or Hex(replyType).ToString = "4E" Then
                 MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
                 errD = True
             Else
@@ -224,7 +222,7 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
             MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
             errD = True
         Else
@@ -258,7 +256,7 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
             MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
             errD = True
         Else
@@ -291,7 +289,7 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
             MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
             errD = True
         Else
@@ -330,7 +328,7 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
             MerrD = "Error Senviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
             errD = True
         Else
@@ -531,10 +529,12 @@ Public Class Inicial
                 entregado = ""
                 rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
                 If Hex(replyType).ToString = "50" Then
+                    value = Hex(rData(Type - 2)).ToString & Hex(rData(Type - 1)).ToString
                     If value = "900" Then
                         MerrD = "OK"
                     Else
                         MerrD = "Write Block Data Error " & value
+                        errD = True
                     End If
                 Else
                     MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType).ToString & "," & Hex(rData(0)).ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString & ">"
@@ -639,7 +639,7 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 And Hex(replyType).ToString <> "4E" Then
+        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
             MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
             errD = True
         Else
@@ -670,7 +670,7 @@ Public Class Inicial
             Dim entregadovalue As String = ""
             If rc <> 0 Then
                 ' ESCRIBIMOS AL HANDLER COMHANDLE
-                ComHandle = rc
+                ComHandle2 = rc
                 Dim Len As Short, Type As Short
                 Dim code As Byte, subcode As Byte
                 Dim MF As Byte = 0
@@ -700,7 +700,7 @@ Public Class Inicial
                 swData(11) = &H30
                 swData(12) = &H30
 
-                rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, MF, s0, s1, Type, rData)
+                rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, MF, s0, s1, Type, rData)
 
                 ' The second command runs only after the first returned rc 0 and reply type 50.
                 If rc = 0 And Hex(MF).ToString = "50" Then
@@ -713,7 +713,7 @@ Public Class Inicial
                     Type = &H0
                     swData(0) = &H31
 
-                    rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, MF, s0, s1, Type, rData)
+                    rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, MF, s0, s1, Type, rData)
                     If rc = 0 Then
                         MerrD = ""
                     Else
@@ -763,7 +763,7 @@ Public Class Inicial
             ' The sixth argument of RS232_ExeCommand is the reply type, called MF in iniciarDLL2.
             ' Here it lands in s0, so s0 is what gets compared with 50, and s1 and s2 hold what
             ' iniciarDLL2 calls s0 and s1.
-            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
 
             If rc = 0 And Hex(s0).ToString = "50" Then
                 MerrD = ""
@@ -805,7 +805,7 @@ Public Class Inicial
             s2 = 0
             Len = 0
             Type = 0
-            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
 
             If rc = 0 And Hex(s0).ToString = "50" Then
                 MerrD = ""
@@ -848,7 +848,7 @@ Public Class Inicial
             Len = 0
             Type = &H40
 
-            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
             If rc = 0 And Hex(s0).ToString = "50" Then
                 ' The reply always carries thirteen fields: byte 0 twice, bytes 1 to 6, then five
                 ' fixed "30" fields. Bytes are unpadded hex, as in GS.
@@ -896,7 +896,7 @@ Public Class Inicial
             Dim sector6 As String = ""
             Dim result As String = ""
 
-            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
             If rc = 0 And Hex(s0).ToString = "50" Then
 
                 If Hex(rData(0)).ToString = "4D" Then '' tipo de Tarjeta
@@ -926,7 +926,7 @@ Public Class Inicial
                     swData(6) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(9, 2), 16)
                     swData(7) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(12, 2), 16)
                     swData(8) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(15, 2), 16)
-                    rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                    rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                     If rc = 0 And Hex(s0).ToString = "50" Then
 
                         '' activamos la tarejta
@@ -938,7 +938,7 @@ Public Class Inicial
                         swData(0) = &H41
                         swData(1) = &H0
                         swData(2) = &H1
-                        rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                        rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                         If rc = 0 And Hex(s0).ToString = "50" Then
                             ''  leer  sector 5 
                             code = &H5A
@@ -948,7 +948,7 @@ Public Class Inicial
                             Len = 2
                             swData(0) = &H52 '' Read sector
                             swData(1) = &H5 '' sector 5
-                            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                             If rc = 0 And Hex(s0).ToString = "50" Then
 
                                 ''Read card data
@@ -967,7 +967,7 @@ Public Class Inicial
                                 Len = 2
                                 swData(0) = &H52 '' Read sector
                                 swData(1) = &H6 '' sector 6
-                                rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                                rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                                 If rc = 0 And Hex(s0).ToString = "50" Then
                                     ''Read card data
 
@@ -1015,8 +1015,9 @@ Public Class Inicial
             If errD Then
                 entregadovalue = "READTV@NO@" & MerrD
                 ' VT_TD runs before this reply is sent, so on failure the server gets the VT_TD@
-                ' reply first and then READTV@NO. VT_TD clears errD itself, which does no harm
-                ' here only because entregadovalue is already built.
+                ' reply first and then READTV@NO. errD is cleared first so that VT_TD's reply tells
+                ' only whether the card was given back.
+                errD = False
                 VT_TD()
             Else
                 entregadovalue = "READTV@OK@" & MerrD
@@ -1054,7 +1055,7 @@ Public Class Inicial
             swData(2) = &H4D
             Type = 0
 
-            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
             If rc = 0 And Hex(s0).ToString = "50" Then
 
                 If Hex(rData(0)).ToString = "4D" Then '' tipo de Tarjeta
@@ -1080,7 +1081,7 @@ Public Class Inicial
                     swData(7) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(12, 2), 16)
                     swData(8) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(15, 2), 16)
 
-                    rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                    rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                     If rc = 0 And Hex(s0).ToString = "50" Then
 
                         '' activamos la tarejta
@@ -1093,7 +1094,7 @@ Public Class Inicial
                         swData(1) = &H0
                         swData(2) = &H1
 
-                        rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                        rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                         If rc = 0 And Hex(s0).ToString = "50" Then
 
                             ''write tarjeta 
@@ -1123,7 +1124,7 @@ Public Class Inicial
                             swData(16) = &H0
                             swData(17) = &H0
 
-                            rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                            rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                             If rc = 0 And Hex(s0).ToString = "50" Then
 
                                 'write
@@ -1151,7 +1152,7 @@ Public Class Inicial
                                 swData(16) = &H0
                                 swData(17) = &H0
 
-                                rc = DLclass2.RS232_ExeCommand(ComHandle, code, subcode, Len, swData, s0, s1, s2, Type, rData)
+                                rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
                                 If rc = 0 And Hex(s0).ToString = "50" Then
 
                                     MerrD = ""
@@ -1192,7 +1193,8 @@ Public Class Inicial
             If errD Then
                 entregadovalue = "WRITETV@NO@" & MerrD
                 ' VT_TC runs before this reply is sent, so on failure the server gets the VT_TC@
-                ' reply first and then WRITETV@NO.
+                ' reply first and then WRITETV@NO. errD is cleared first, as in READ_VT.
+                errD = False
                 VT_TC()
             Else
                 entregadovalue = "WRITETV@OK@" & MerrD
@@ -1344,7 +1346,8 @@ Public Class Inicial
     Sub EscoA()
         WindowState = FormWindowState.Minimized
         ShowInTaskbar = False
-        Tray.Visible = True
+        ' Tray exists only when esconderApp ran, that is with a configured server.
+        If Tray IsNot Nothing Then Tray.Visible = True
     End Sub
 
     Sub MostrarA()
@@ -1389,8 +1392,9 @@ Public Class Inicial
     Private Sub Form1_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
 
-            Tray.Visible = False
-            llamarBAT()
+            If Tray IsNot Nothing Then Tray.Visible = False
+            ' terminarConexion sets nollamarBAT before Application.Restart closes this form.
+            If Not nollamarBAT Then llamarBAT()
 
         Catch ex As Exception
 

@@ -219,7 +219,8 @@ Public Class InterfaceCliente
   Public Sub EscoA()
       Me.WindowState = FormWindowState.Minimized
       Me.ShowInTaskbar = False
-      Tray.Visible = True
+      ' Without a configured IP there is no tray icon to show.
+      If Tray IsNot Nothing Then Tray.Visible = True
   End Sub
   Public Sub MostrarA()
       Me.WindowState = FormWindowState.Maximized
@@ -265,13 +266,14 @@ Public Class InterfaceCliente
     terminarConexion()
   End Sub
   ''' <summary>
-  ''' Runs on every close, including the one Application.Restart triggers. The batch file path is
-  ''' relative, so it resolves against the working directory.
+  ''' Runs on every close. The batch file is skipped on the close that Application.Restart triggers
+  ''' (terminarConexion sets nollamarBAT); its path is relative, so it resolves against the working
+  ''' directory.
   ''' </summary>
   Private Sub Form1_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
     Try
-      Tray.Visible = False
-      llamarBAT()
+      If Tray IsNot Nothing Then Tray.Visible = False
+      If Not nollamarBAT Then llamarBAT()
     Catch ex As Exception
     End Try
   End Sub

@@ -115,7 +115,8 @@ Public Class Correcion
 
 
         ' With no rows the indexer throws, and the empty Catch leaves the previous photo on
-        ' screen.
+        ' screen; the handled movement is forgotten so that ActualizarPlaca doesn't repeat it.
+        If data.Rows.Count = 0 Then GIDMovimientos = ""
         Try
 
             Dim fila As String = dataGriew(1, 0).Value.ToString + " (" + dataGriew(2, 0).Value.ToString + ")"
@@ -233,6 +234,8 @@ Public Class Correcion
         PlacaLeida.Text = Gplaca
 
         Dim noiamgen As Boolean = False
+        ' Both boxes get a new image below; the ones they show now are released at the end.
+        Dim anteriores As Image() = {General.Image, placaPB.Image}
         ' The photo name is <plate>-1.jpg for entries and <plate>-2.jpg otherwise. cambiarPlaca
         ' must use the same suffix.
         If Gtipo = "Ingreso" Then
@@ -281,6 +284,7 @@ Public Class Correcion
 
                 Dim grafico As Graphics = Graphics.FromImage(destImage)
                 grafico.DrawImage(General.Image, destRect, destRect2, GraphicsUnit.Pixel)
+                grafico.Dispose()
 
                 placaPB.Image = destImage
                 placaPB.SizeMode = PictureBoxSizeMode.StretchImage
@@ -300,6 +304,9 @@ Public Class Correcion
 
 
         End Try
+        For Each anterior In anteriores
+            If anterior IsNot Nothing Then anterior.Dispose()
+        Next
 
     End Sub
 
@@ -313,6 +320,8 @@ Public Class Correcion
 
     Sub ActualizarPlaca()
 
+        ' Nothing is shown once the last pending reading was handled.
+        If GIDMovimientos = "" Then Exit Sub
         Dim idPlacaMaestra As String = ""
 
         ' An unchanged plate only marks the movement processed. A changed plate must first be
@@ -335,13 +344,14 @@ Public Class Correcion
                 End While
                 SQLdr.Close()
 
-                ' The reading is merged into the existing plate: the movement moves to it, the
-                ' reading's own Placas row is deleted, and the entry or exit counter and date are
-                ' updated.
+                ' The reading is merged into the existing plate: the movement moves to it and is
+                ' marked processed, the reading's own Placas row is deleted, and the entry or exit
+                ' counter and date are updated.
                 If existePlaca Then
 
                     SQL = "update  Movimientos set   IdPlacas = '" + idPlacaMaestra + "'   where Id  =  " & GIDMovimientos & " "
                     inicial.CN.runQuery(SQL)
+                    inicial.CN.runQuery("update Movimientos set usuarioProcesado = @usuario, fechaProcesado = GETDATE(), procesado = 1 where Id = @id", New SqlClient.SqlParameter("@usuario", inicial.SESSIONCodigo), New SqlClient.SqlParameter("@id", GIDMovimientos))
 
                     SQL = "delete from  Placas  where Id  =  " & GIDPlacas & " "
                     inicial.CN.runQuerySE(SQL)
@@ -357,6 +367,8 @@ Public Class Correcion
                     End If
                 Else
 
+                    ' The reading's own Placas row takes the corrected plate, as its photo did.
+                    inicial.CN.runQuery("update Placas set placa = @placa where Id = @id", New SqlClient.SqlParameter("@placa", PlacaLeida.Text), New SqlClient.SqlParameter("@id", GIDPlacas))
                     SQL = "update  Movimientos set   usuarioProcesado = '" + inicial.SESSIONCodigo + "', fechaProcesado = GETDATE(), procesado = 1   where Id  =  " & GIDMovimientos & " "
                     inicial.CN.runQuery(SQL)
 

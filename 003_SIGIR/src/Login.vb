@@ -18,7 +18,7 @@ Public Class Login
     End Sub
     Sub logearse()
 
-        Dim lector As SqlDataReader
+        Dim lector As SqlDataReader = Nothing
         Dim codigo As String
         Dim idusuario As String
 
@@ -63,6 +63,8 @@ Public Class Login
                 MsgBox("Usuario o clave invalida")
             End If
         Catch ex As Exception
+            ' A read that failed inside the loop left the reader open on the shared connection.
+            If lector IsNot Nothing Then lector.Close()
             MsgBox(" Error " & ex.Message)
         End Try
 

@@ -93,7 +93,7 @@ Public Class conexion
             run = True
         Catch ex As Exception
             run = False
-            LOGFC(run)
+            LOGFC("Error SQL: " & ex.Message & " " & cadInsert)
         End Try
 
         Return run

@@ -40,10 +40,11 @@ Public Class funciones
         Try
             Dim Lectura As StreamReader = New StreamReader("config.cfn")
             ArchivoConf = Lectura.ReadToEnd
+            ' Closed before decoding, so a corrupt file doesn't leave it open.
+            Lectura.Close()
             Dim tmp() As String = Split(Desencriptar(ArchivoConf), "@@@@")
             u(0) = tmp(0)
             u(1) = tmp(1)
-            Lectura.Close()
 
 
         Catch ex As Exception

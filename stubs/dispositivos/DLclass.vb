@@ -6,7 +6,9 @@
 Public Class DLclass
 
     Private Shared Abiertos As New List(Of Integer)
-    Private Shared UltimoHandle As Integer = 0
+    ' Como los handles de puerto del sistema, no se repiten entre los dos dispositivos: DLclass2
+    ' también toma el suyo de aquí.
+    Friend Shared UltimoHandle As Integer = 0
     ' Posición de la tarjeta: 0 depósito, 1 lector RF, 2 boca, 3 papelera.
     Private Shared Posicion As Integer = 0
     Private Shared Tarjeta As New TarjetaSimulada(New Byte() {&H1A, &H2B, &H3C, &H4D})

@@ -6,7 +6,6 @@
 Public Class DLclass2
 
     Private Shared Abiertos As New List(Of Integer)
-    Private Shared UltimoHandle As Integer = 0
     ' Posición de la tarjeta: 0 dentro del lector, 1 devuelta a la boca, 2 capturada.
     Private Shared Posicion As Integer = 0
     Private Shared ClaveCargada(5) As Byte
@@ -14,9 +13,9 @@ Public Class DLclass2
 
     Public Shared Function CRT310NROpen(PORT As String) As Integer
         If String.IsNullOrEmpty(PORT) Then Return 0
-        UltimoHandle += 1
-        Abiertos.Add(UltimoHandle)
-        Return UltimoHandle
+        DLclass.UltimoHandle += 1
+        Abiertos.Add(DLclass.UltimoHandle)
+        Return DLclass.UltimoHandle
     End Function
 
     Public Shared Function RS232_ExeCommand(ComHandle As Integer, code As Byte, subcode As Byte, Len As Short, swData As Byte(),

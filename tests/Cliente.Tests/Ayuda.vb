@@ -16,6 +16,15 @@ Module Ayuda
         Return condicion()
     End Function
 
+    ' Runs the action with a cerrarCliente.bat that leaves a file behind; tells whether it ran.
+    Function CierraConBat(accion As Action) As Boolean
+        IO.File.WriteAllText("cerrarCliente.bat", "#!/bin/sh" & vbLf & "touch cerrado" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x cerrarCliente.bat").WaitForExit()
+        IO.File.Delete("cerrado")
+        accion()
+        Return Esperar(Function() IO.File.Exists("cerrado"), 2)
+    End Function
+
     ' Shows the form with the message loop's context, as Application.Run gives it.
     Sub Mostrar(f As Form)
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())

@@ -2,8 +2,14 @@ Public Class ClienteTests
     <Fact>
     Sub Sin_config2_cfn_abre_Configuracion_que_valida_el_puerto_y_guarda_lo_que_el_inicio_lee()
         IO.File.Delete("config2.cfn")
-        Mostrar(Global.Cliente.My.MyProject.Forms.Inicial)
+        Dim inicio = Global.Cliente.My.MyProject.Forms.Inicial
+        Mostrar(inicio)
         Dim f = Application.OpenForms.OfType(Of Configuracion).Single()
+        ' Without a server there is no tray icon: minimizing (which reaches EscoA under a window
+        ' manager) and closing still work, and closing runs cerrarCliente.bat.
+        inicio.WindowState = FormWindowState.Minimized
+        Application.DoEvents()
+        Assert.True(CierraConBat(Sub() inicio.Close()))
         f.IP.Text = "127.0.0.1"
         f.Puerto.Text = "ocho"
         Assert.Equal({"Error: Los campos  puerto son númericos y obligatorios "}, Mensajes(Sub() f.GuardarConfiguracion.PerformClick()))
@@ -44,7 +50,7 @@ Public Class ClienteTests
         Assert.Equal("TW@OK@OK@T-0001@", servidor.Pedir("DT@T-0001@tarjetaWRITE"))
         Assert.Equal("TR@OK@T-0001" & New String(ChrW(0), 10) & "@", servidor.Pedir("DT@COM7@tarjetaREAD"))
         Assert.StartsWith("GS@OK@", servidor.Pedir("DT@COM7@getSensorStatus"))
-        Assert.Equal({"MR@OK@", "MG@OK@", "MR2@OK@", "ME@OK@ME@OK@"}, {"tarjetaRFID", "tarjetaGATE", "tarjetaRFID2", "tarjetaERROR"}.Select(Function(c) servidor.Pedir("DT@COM7@" & c)))
+        Assert.Equal({"MR@OK@", "MG@OK@", "MR2@OK@", "ME@OK@"}, {"tarjetaRFID", "tarjetaGATE", "tarjetaRFID2", "tarjetaERROR"}.Select(Function(c) servidor.Pedir("DT@COM7@" & c)))
     End Sub
 
     <Fact>
@@ -53,6 +59,8 @@ Public Class ClienteTests
         Dim f As New Inicial
         Mostrar(f)
         Assert.Equal("I2@OK@", servidor.Pedir("VT@COM7@inciarTarjeta"))
+        ' Starting the dispenser afterwards leaves the reader's commands on the reader's port.
+        Assert.Equal("I@OK@", servidor.Pedir("DT@COM8@inciarTarjeta"))
         Assert.StartsWith("GS2@OK@", servidor.Pedir("VT@COM7@getSensorStatus"))
         Assert.Equal("WRITETV@OK@", servidor.Pedir("VT@COM7@tarjetaWrite"))
         Assert.Matches("^READTV@OK@[0-9A-F]+_-\x00{15}_\x00{16}$", servidor.Pedir("VT@COM7@tarjetaRead"))
@@ -71,8 +79,9 @@ Public Class ClienteTests
             servidor.Pedir("DT@COM7@inciarTarjeta")
             Assert.StartsWith("AC@NO@Error auteticando  en la tarjeta PASSS = 010203040506", servidor.Pedir("DT@COM7@tarjetaACTIVE"))
             servidor.Pedir("VT@COM7@inciarTarjeta")
-            Assert.Contains("READTV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaRead"))
-            Assert.Contains("WRITETV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaWrite"))
+            ' The card is still given back or kept, and those replies say so.
+            Assert.StartsWith("VT_TD@OK@READTV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaRead"))
+            Assert.StartsWith("VT_TC@OK@WRITETV@NO@Error check Password", servidor.Pedir("VT@COM7@tarjetaWrite"))
         Finally
             Global.Cliente.My.MySettings.Default.ClaveTarjetas = clave
         End Try
@@ -84,9 +93,10 @@ Public Class ClienteTests
         Dim f As New InterfaceCliente
         Mostrar(f)
         Dim pantalla = Application.OpenForms.OfType(Of DispensadorForm).Last()
-        servidor.Enviar("activarMueble:presentacion.mp4:Bienvenido")
+        Assert.True(Esperar(Function() pantalla.iniciaPresentacion, 10))
+        servidor.Enviar("activarMueble:bienvenida.mp4:Bienvenido")
         Assert.True(Esperar(Function() pantalla.TEXTO.Text = "Bienvenido"))
-        Assert.Equal("presentacion.mp4", pantalla.VIDEO.URL)
+        Assert.Equal("bienvenida.mp4", pantalla.VIDEO.URL)
         ' The player's end of the video runs the form's end-of-video logic.
         Assert.True(Esperar(Function() Not resetVarBeforVideo, 10))
         servidor.Enviar("INFO:Pase")
@@ -98,9 +108,20 @@ Public Class ClienteTests
         pantalla.codigoDeBarras.Text = "7701234"
         Soltar(pantalla.codigoDeBarras, Keys.Enter)
         Assert.Equal({"7701234"}, IO.File.ReadAllLines("codigo.txt"))
+        ' A code that can't be saved is logged.
+        Dim log = "logs/log-" & Date.Now.Year & Date.Now.Month & ".txt"
+        IO.File.Delete(log)
+        IO.File.Delete("codigo.txt")
+        IO.Directory.CreateDirectory("codigo.txt")
+        pantalla.codigoDeBarras.Text = "7705678"
+        Soltar(pantalla.codigoDeBarras, Keys.Enter)
+        IO.Directory.Delete("codigo.txt")
+        Assert.Contains("7705678", IO.File.ReadAllText(log))
 
         Dim salir = CType(GetType(InterfaceCliente).GetField("_menuExit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripMenuItem)
-        salir.PerformClick()
+        ' terminarConexion leaves this flag so that the close of its restart skips the batch file.
+        f.nollamarBAT = True
+        Assert.False(CierraConBat(Sub() salir.PerformClick()))
         Assert.True(f.IsDisposed)
     End Sub
 End Class

@@ -4,6 +4,11 @@ Public Class LecturasTests
         Return grilla.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = placa And (sentido Is Nothing OrElse r.Cells(2).Value.ToString = sentido)).Index
     End Function
 
+    ' The plate and the processed mark of a movement, from the database.
+    Private Function Movimiento(id As Object) As DataRow
+        Return Formas.inicial.CN.DataTableQuery("select P.placa, M.procesado from Movimientos M inner join Placas P on P.Id = M.IdPlacas where M.Id = @id", New SqlClient.SqlParameter("@id", id)).Rows(0)
+    End Function
+
     Private Function Existe(ruta As String) As Boolean
         Try
             Call New Net.WebClient().DownloadData(URLImagenes & ruta)
@@ -15,9 +20,11 @@ Public Class LecturasTests
 
     <Fact>
     Sub Monitoreo_filtra_por_camara_y_muestra_las_tres_fotos()
-        Iniciar().MonitorTiempoRealToolStripMenuItem.PerformClick()
+        ' A camera id after a gap in the ids.
+        Iniciar().CN.runQuery("insert into Camaras (Id, nombre, tipo) values (@id, @nombre, 1)", New SqlClient.SqlParameter("@id", 7), New SqlClient.SqlParameter("@nombre", "Patio"))
+        Formas.inicial.MonitorTiempoRealToolStripMenuItem.PerformClick()
         Dim f = Formas.Monitoreo
-        Assert.Equal({"[Todas las Camaras]", "Entrada", "Salida"}, f.Camaras.Items.Cast(Of String).Take(3))
+        Assert.Equal({"[Todas las Camaras]", "Entrada", "Salida", "Patio"}, f.Camaras.Items.Cast(Of String))
         Dim fechas = Columna(f.dataGriew, 3).Select(Function(t) Date.Parse(t)).ToList()
         Assert.Equal(fechas.OrderByDescending(Function(d) d), fechas)
 
@@ -40,15 +47,16 @@ Public Class LecturasTests
     End Sub
 
     <Fact>
-    Sub Correcion_placa_corregida_a_una_existente_mueve_la_foto_y_une_la_lectura()
+    Sub Correcion_placa_corregida_a_una_existente_mueve_la_foto_une_la_lectura_y_la_marca_procesada()
         Iniciar().CorreccionDePlacasToolStripMenuItem.PerformClick()
         Dim f = Formas.Correcion
-        Dim antes = Columna(f.dataGriew, 0).Where(Function(p) p = "ABC123").Count()
-        Clic(f.dataGriew, 0, Fila(f.dataGriew, "DEF456", "Ingreso"))
-        f.PlacaLeida.Text = "ABC123"
+        Dim renglon = Fila(f.dataGriew, "DEF456", "Ingreso")
+        Dim id = f.dataGriew(8, renglon).Value
+        Clic(f.dataGriew, 0, renglon)
+        f.PlacaLeida.Text = "GHK321"
         Enter(f.PlacaLeida)
         Assert.DoesNotContain("DEF456", Columna(f.dataGriew, 0))
-        Assert.Equal(antes + 1, Columna(f.dataGriew, 0).Where(Function(p) p = "ABC123").Count())
+        Assert.Equal({"GHK321", "1"}, {Movimiento(id)(0).ToString, Movimiento(id)(1).ToString})
         Assert.False(Existe("/fotosANPR/D/DE/DEF/DEF456-1.jpg"))
     End Sub
 
@@ -58,10 +66,12 @@ Public Class LecturasTests
         Dim f = Formas.Correcion
         f.Camaras.SelectedIndex = 2
         Assert.Equal({"Salida"}, Columna(f.dataGriew, 1).Distinct())
+        Dim id = f.dataGriew(8, Fila(f.dataGriew, "ABC123")).Value
         Clic(f.dataGriew, 0, Fila(f.dataGriew, "ABC123"))
         f.PlacaLeida.Text = "QRS777"
         Enter(f.PlacaLeida)
         Assert.DoesNotContain("ABC123", Columna(f.dataGriew, 0))
+        Assert.Equal({"QRS777", "1"}, {Movimiento(id)(0).ToString, Movimiento(id)(1).ToString})
         Assert.True(Existe("/fotosANPR/Q/QR/QRS/QRS777-2.jpg"))
         Assert.False(Existe("/fotosANPR/A/AB/ABC/ABC123-2.jpg"))
     End Sub
