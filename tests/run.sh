@@ -12,7 +12,7 @@ fi
 python3 stubs/sqlserver/sqlserver.py $PUERTO_SQL >/tmp/pruebas-sql.log 2>&1 & pids="$pids $!"
 python3 stubs/imageserver/imageserver.py $PUERTO_IMAGENES >/tmp/pruebas-imagenes.log 2>&1 & pids="$pids $!"
 trap 'kill $pids 2>/dev/null' EXIT
-for p in 002_Cliente/InterfaceCliente/InterfaceCliente.vbproj tests/SIGIR.Tests tests/Cliente.Tests; do
+for p in Cliente/InterfaceCliente/InterfaceCliente.vbproj tests/SIGIR.Tests tests/Cliente.Tests; do
   dotnet build -nologo -v q "$p" || { echo "0 passed, 1 failed"; exit 1; }
 done
 sleep 1

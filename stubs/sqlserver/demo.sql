@@ -1,5 +1,5 @@
 -- Demo data for the SQL Server stand-in (sqlserver.py), used only to run/test this program here.
--- The stand-in runs it after 003_SIGIR/SIGIR.sql. The image stand-in has photos for these plates and dates.
+-- The stand-in runs it after SIGIR/SIGIR.sql. The image stand-in has photos for these plates and dates.
 
 INSERT INTO TiposDeUsuarios (Id, nombre) VALUES (1, 'Administrador'), (2, 'Supervisor'), (3, 'Operador'), (4, 'Cajero');
 

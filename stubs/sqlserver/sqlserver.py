@@ -1,7 +1,7 @@
 # Stand-in for SQL Server, used only to run/test this program here (no SQL Server runs on this
 # machine). It speaks the part of TDS 7.4 that Mono's SqlClient uses (PRELOGIN without encryption,
 # LOGIN7 with any user, SQL batches, RPC sp_executesql with typed parameters, attention) and hands
-# the SQL to an in-memory SQLite database built at start from 003_SIGIR/SIGIR.sql and demo.sql.
+# the SQL to an in-memory SQLite database built at start from SIGIR/SIGIR.sql and demo.sql.
 # T-SQL that SQLite lacks is translated: SELECT TOP n (-> LIMIT n), GETDATE() (a function),
 # IDENTITY(1,1) (-> INTEGER PRIMARY KEY); NVARCHAR columns compare without case (COLLATE NOCASE).
 # Tables keyed by INT/BIGINT are WITHOUT ROWID, so that, as in SQL Server, a read without ORDER BY
@@ -12,7 +12,7 @@
 import datetime, os, re, socketserver, sqlite3, struct, sys, threading
 
 AQUI = os.path.dirname(os.path.abspath(__file__))
-ESQUEMA = os.path.join(AQUI, '..', '..', '003_SIGIR', 'SIGIR.sql')
+ESQUEMA = os.path.join(AQUI, '..', '..', 'SIGIR', 'SIGIR.sql')
 DEMO = os.path.join(AQUI, 'demo.sql')
 COLACION = bytes.fromhex('0904D00034')          # SQL_Latin1_General_CP1_CI_AS
 BASE_1900 = datetime.datetime(1900, 1, 1)
