@@ -32,7 +32,7 @@ Public Class Configuracion
     ''' <summary>
     ''' Any way of closing this window ends the whole application.
     ''' </summary>
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Configuracion_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs)

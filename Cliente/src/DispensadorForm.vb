@@ -3,7 +3,7 @@ Public Class DispensadorForm
     Public videoActual As String = ""
     Public estadoActual As Boolean = False
     Public codigo As String = ""
-    Private Sub DISPENSADOR_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub DispensadorForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim elAlto As Short = Me.Height
         Dim elAncho As Short = Me.Width
         VIDEO.Top = 20

@@ -1357,7 +1357,7 @@ Public Class Inicial
     End Sub
 
 
-    Private Sub Form1_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub Inicial_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Minimizing hides the window to the tray instead of the taskbar.
         If WindowState = FormWindowState.Minimized Then EscoA()
     End Sub
@@ -1389,7 +1389,7 @@ Public Class Inicial
         ShowDialog()
     End Sub
 
-    Private Sub Form1_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub Inicial_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
 
             If Tray IsNot Nothing Then Tray.Visible = False

@@ -9,7 +9,7 @@ Public Class InterfaceCliente
   Public esperaDelServidor, esperadeCopiarFotos, esperaDelServidorArchivos, esperaDelServidorWEB As Boolean
   Public cuentas = 0
   Public logMaximo As Integer
-  Private Sub Inicial_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub InterfaceCliente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     ' Server IP and port come from config(1) and config(2); an empty IP opens the configuration
     ' window instead of connecting.
     Control.CheckForIllegalCrossThreadCalls = False
@@ -231,7 +231,7 @@ Public Class InterfaceCliente
   ''' <summary>
   ''' Minimizing always sends the window back to the tray.
   ''' </summary>
-  Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.SizeChanged
+  Private Sub InterfaceCliente_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.SizeChanged
     If Me.WindowState = FormWindowState.Minimized Then
       EscoA()
     End If
@@ -270,7 +270,7 @@ Public Class InterfaceCliente
   ''' (terminarConexion sets nollamarBAT); its path is relative, so it resolves against the working
   ''' directory.
   ''' </summary>
-  Private Sub Form1_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+  Private Sub InterfaceCliente_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
     Try
       If Tray IsNot Nothing Then Tray.Visible = False
       If Not nollamarBAT Then llamarBAT()

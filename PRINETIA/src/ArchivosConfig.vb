@@ -2,7 +2,7 @@ Public Class ArchivosConfig
     Private Sub ArchivosConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
-    Private Sub AC_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub ArchivosConfig_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         inicial.desbloquear()
     End Sub
     Private Sub Encriptar_Click(sender As Object, e As EventArgs) Handles Encriptar.Click

@@ -140,7 +140,7 @@ Public Class Autorizaciones
         Me.Enabled = False
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Autorizaciones_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         inicial.desbloquear()
     End Sub
 

@@ -90,7 +90,7 @@ or Categorias.descripcion like '%" & filtro & "%'  or Categorias.Id like '%" & f
 
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Categorias_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         inicial.desbloquear()
     End Sub
 

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Public Class AutorizacionesF
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub AutorizacionesF_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Autorizaciones.Enabled = True
         Autorizaciones.Buscar()
     End Sub

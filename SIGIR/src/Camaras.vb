@@ -67,7 +67,7 @@ Public Class Camaras
         Formulario()
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Camaras_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         inicial.desbloquear()
     End Sub
 End Class

@@ -8,7 +8,7 @@ Public Class CamarasF
         Tipo.DropDownStyle = ComboBoxStyle.DropDownList
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub CamarasF_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing re-enables Camaras and reruns its Buscar.
         Camaras.Enabled = True
         Camaras.Buscar()

@@ -2,7 +2,7 @@ Public Class CategoriasF
     Private Sub CategoriasF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub CategoriasF_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Categorias.Enabled = True : Categorias.Buscar()
     End Sub
     Public Sub CargarRegistro(idR As String)

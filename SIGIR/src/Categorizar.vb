@@ -25,7 +25,7 @@ Public Class Categorizar
         End If
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Categorizar_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         inicial.desbloquear()
     End Sub
 End Class

@@ -20,7 +20,7 @@ Public Class Configuracion
     ''' <summary>
     ''' Cerrar esta ventana termina el programa; la configuración se lee al iniciar.
     ''' </summary>
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Configuracion_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles Servidor.KeyPress, BaseDeDatos.KeyPress, usuario.KeyPress, Clave.KeyPress, SERVIDORFTP.KeyPress

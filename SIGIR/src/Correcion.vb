@@ -146,7 +146,7 @@ Public Class Correcion
     ''' RowEnter also fires on keyboard navigation, so the arrow keys change the photo as well as
     ''' clicks do.
     ''' </summary>
-    Private Sub EventoTeclado_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dataGriew.RowEnter
+    Private Sub dataGriew_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dataGriew.RowEnter
         Try
             Dim fila As String = dataGriew(1, e.RowIndex).Value.ToString + " (" + dataGriew(2, e.RowIndex).Value.ToString + ")"
 
@@ -442,7 +442,7 @@ Public Class Correcion
 
     End Function
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Correcion_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         inicial.desbloquear()
 

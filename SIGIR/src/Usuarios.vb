@@ -79,7 +79,7 @@ Public Class Usuarios
     Private Sub InputBuscarUsuarios_KeyUp(sender As Object, e As KeyEventArgs) Handles InputBuscarUsuarios.KeyUp
 
     End Sub
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Usuarios_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         inicial.desbloquear()
     End Sub
 

@@ -6,7 +6,7 @@ Public Class UsuariosF
         TipoUsuario.DataSource = inicial.CN.DataTableQuery("SELECT Id, nombre FROM TiposDeUsuarios order by Id")
     End Sub
 
-    Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub UsuariosF_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Usuarios.Enabled = True
         Usuarios.Buscar()
     End Sub

@@ -111,7 +111,7 @@ Public Class inicial
 
     End Sub
 
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub inicial_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing the main form ends the whole application, including any open child forms. When
         ' Application.Exit is what closes it, calling it again would re-enter it without end.
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
