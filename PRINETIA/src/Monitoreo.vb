@@ -100,7 +100,7 @@ Public Class Monitoreo
         Dim wcamara As String = ""
         Dim where As String = ""
 
-        Dim condicon As String = ""
+        Dim condicion As String = ""
         If placa.Text <> "" Then
             wplaca = " A.placa LIKE '%" + placa.Text.Replace("'", "''") + "%'  "
             where = " WHERE "
@@ -110,7 +110,7 @@ Public Class Monitoreo
             wcamara = " B.Nombre = '" + Camaras.Text.Replace("'", "''") + "'  "
             If wplaca <> "" Then
                 ' " And " is needed only when both the plate and the camera filters are present.
-                condicon = " And "
+                condicion = " And "
             End If
             where = " WHERE "
         End If
@@ -129,7 +129,7 @@ Public Class Monitoreo
             INNER JOIN Camaras AS B ON B.id = C.IdCamara
 
         " + where + "
-           " + wplaca + " " + condicon + " " + wcamara + "   ORDER BY  C.fecha_lectura desc 
+           " + wplaca + " " + condicion + " " + wcamara + "   ORDER BY  C.fecha_lectura desc 
             "
 
         data = inicial.CN.DataTableQuery(SQL)

@@ -21,7 +21,7 @@ Public Class CategoriasF
     End Sub
     Private Sub Guardar_Click(sender As Object, e As EventArgs) Handles Guardar.Click
         Dim IDR As String = ID.Text
-        Dim Garantia As String = Nombres.Text
+        Dim NombreR As String = Nombres.Text
         Dim DescripcionR As String = Descripcion.Text
         Dim Orden As String = "0"
         Dim PrecioR As String = Precio.Text
@@ -29,7 +29,7 @@ Public Class CategoriasF
         Dim validacioNum As Boolean = False
 
 
-        If Garantia <> "" And DescripcionR <> "" And Orden <> "" And PrecioR <> "" Then
+        If NombreR <> "" And DescripcionR <> "" And Orden <> "" And PrecioR <> "" Then
             validacioObl = True
         End If
         If validacioObl Then
@@ -49,7 +49,7 @@ Public Class CategoriasF
 
                 If Edicion Then
 
-                    consultaSQL = "update  categorias set  nombre ='" & Garantia.Replace("'", "''") & "',descripcion = '" & DescripcionR.Replace("'", "''") & "', orden = '" & Orden & "' , precio = '" & PrecioR & "'  where Id  =  " & IDR & " "
+                    consultaSQL = "update  categorias set  nombre ='" & NombreR.Replace("'", "''") & "',descripcion = '" & DescripcionR.Replace("'", "''") & "', orden = '" & Orden & "' , precio = '" & PrecioR & "'  where Id  =  " & IDR & " "
                     If inicial.CN.runQuery(consultaSQL) Then
                         MsgBox("Registro Actualizado")
                     Else
@@ -57,7 +57,7 @@ Public Class CategoriasF
 
                     End If
                 Else
-                    consultaSQL = "insert into   categorias (Id,nombre,descripcion,orden,precio) values ('" & IDR & "','" & Garantia.Replace("'", "''") & "','" & DescripcionR.Replace("'", "''") & "','" & Orden & "' ,'" & PrecioR & "') "
+                    consultaSQL = "insert into   categorias (Id,nombre,descripcion,orden,precio) values ('" & IDR & "','" & NombreR.Replace("'", "''") & "','" & DescripcionR.Replace("'", "''") & "','" & Orden & "' ,'" & PrecioR & "') "
                     If inicial.CN.runQuery(consultaSQL) Then
                         MsgBox("Registro Creado")
                     Else

@@ -233,7 +233,7 @@ Public Class Correcion
 
         PlacaLeida.Text = Gplaca
 
-        Dim noiamgen As Boolean = False
+        Dim noImagen As Boolean = False
         ' Both boxes get a new image below; the ones they show now are released at the end.
         Dim anteriores As Image() = {General.Image, placaPB.Image}
         ' The photo name is <plate>-1.jpg for entries and <plate>-2.jpg otherwise. cambiarPlaca
@@ -262,13 +262,13 @@ Public Class Correcion
             ' The path is relative to the working directory.
             General.Image = Bitmap.FromFile("nodiponible.jpg")
             General.SizeMode = PictureBoxSizeMode.StretchImage
-            noiamgen = True
+            noImagen = True
 
         End Try
 
 
         Try
-            If noiamgen = False Then
+            If noImagen = False Then
 
                 Dim newWidth As Integer = CInt(pw)
                 Dim newHeight As Integer = CInt(ph)

@@ -24,7 +24,7 @@ Public Class Login
 
 
         Dim nombre As String
-        Dim nombreTipoUsuario As String
+        Dim tipoUsuario As String
 
         Dim usuario As String
         Dim clave As String
@@ -34,7 +34,7 @@ Public Class Login
         usuario = ""
         clave = ""
         idusuario = ""
-        nombreTipoUsuario = ""
+        tipoUsuario = ""
         Try
             SQL = "Select Id,Nombres,usuario,idTipoDeUsuarios from usuarios where usuario = '" & Replace(InputUsuario.Text, "'", "''") & "' and clave =  '" & Replace(inicial.FG.Encriptar(InputClave.Text), "'", "''") & "' and activo = 1 "
             lector = inicial.CN.datosQuery(SQL)
@@ -43,21 +43,21 @@ Public Class Login
                 codigo = lector.GetInt32(0).ToString
                 nombre = lector.GetString(1).ToString
                 usuario = lector.GetString(2).ToString
-                nombreTipoUsuario = lector.GetInt32(3).ToString
+                tipoUsuario = lector.GetInt32(3).ToString
             End While
 
             lector.Close()
             If usuario <> "" Then
-                inicial.Text = inicial.Text & " - " & nombre & " - " & inicial.FG.nombreTipoUsaurio(nombreTipoUsuario)
+                inicial.Text = inicial.Text & " - " & nombre & " - " & inicial.FG.nombreTipoUsuario(tipoUsuario)
 
                 inicial.SESSIONCodigo = codigo
                 inicial.SESSIONLogin = True
                 inicial.SESSIONNombre = nombre
-                inicial.SESSIONNombreTipoDeUsario = nombreTipoUsuario
-                inicial.SESSIONNombreTipoDeUsario = inicial.FG.nombreTipoUsaurio(nombreTipoUsuario)
+                inicial.SESSIONNombreTipoDeUsuario = tipoUsuario
+                inicial.SESSIONNombreTipoDeUsuario = inicial.FG.nombreTipoUsuario(tipoUsuario)
                 log = True
                 inicial.Visible = True
-                inicial.validarMenus(nombreTipoUsuario)
+                inicial.validarMenus(tipoUsuario)
                 Me.Close()
             Else
                 MsgBox("Usuario o clave invalida")

@@ -24,9 +24,9 @@ Partial Class Usuarios
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Usuarios))
         Me.InputBuscarUsuarios = New System.Windows.Forms.TextBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.BotonBuscar = New System.Windows.Forms.Button()
         Me.dataGriewUsuarios = New System.Windows.Forms.DataGridView()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.BotonAgregar = New System.Windows.Forms.Button()
         CType(Me.dataGriewUsuarios, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -38,16 +38,16 @@ Partial Class Usuarios
         Me.InputBuscarUsuarios.Size = New System.Drawing.Size(252, 26)
         Me.InputBuscarUsuarios.TabIndex = 9
         '
-        'Button1
+        'BotonBuscar
         '
-        Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button1.Location = New System.Drawing.Point(270, 34)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(113, 31)
-        Me.Button1.TabIndex = 10
-        Me.Button1.Text = "Buscar"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.BotonBuscar.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BotonBuscar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BotonBuscar.Location = New System.Drawing.Point(270, 34)
+        Me.BotonBuscar.Name = "BotonBuscar"
+        Me.BotonBuscar.Size = New System.Drawing.Size(113, 31)
+        Me.BotonBuscar.TabIndex = 10
+        Me.BotonBuscar.Text = "Buscar"
+        Me.BotonBuscar.UseVisualStyleBackColor = True
         '
         'dataGriewUsuarios
         '
@@ -63,17 +63,17 @@ Partial Class Usuarios
         Me.dataGriewUsuarios.Size = New System.Drawing.Size(752, 409)
         Me.dataGriewUsuarios.TabIndex = 11
         '
-        'Button2
+        'BotonAgregar
         '
-        Me.Button2.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button2.Location = New System.Drawing.Point(641, 31)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(123, 37)
-        Me.Button2.TabIndex = 13
-        Me.Button2.Text = "+ Agregar"
-        Me.Button2.UseVisualStyleBackColor = False
+        Me.BotonAgregar.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.BotonAgregar.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BotonAgregar.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BotonAgregar.Location = New System.Drawing.Point(641, 31)
+        Me.BotonAgregar.Name = "BotonAgregar"
+        Me.BotonAgregar.Size = New System.Drawing.Size(123, 37)
+        Me.BotonAgregar.TabIndex = 13
+        Me.BotonAgregar.Text = "+ Agregar"
+        Me.BotonAgregar.UseVisualStyleBackColor = False
         '
         'Usuarios
         '
@@ -81,9 +81,9 @@ Partial Class Usuarios
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(776, 495)
         Me.Controls.Add(Me.dataGriewUsuarios)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.BotonBuscar)
         Me.Controls.Add(Me.InputBuscarUsuarios)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.BotonAgregar)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "Usuarios"
         Me.Text = "Usuarios"
@@ -93,7 +93,7 @@ Partial Class Usuarios
 
     End Sub
     Friend WithEvents InputBuscarUsuarios As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents BotonBuscar As System.Windows.Forms.Button
     Friend WithEvents dataGriewUsuarios As System.Windows.Forms.DataGridView
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents BotonAgregar As System.Windows.Forms.Button
 End Class

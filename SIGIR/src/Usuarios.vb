@@ -6,7 +6,7 @@ Public Class Usuarios
         SQL = ""
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub BotonBuscar_Click(sender As Object, e As EventArgs) Handles BotonBuscar.Click
         Buscar()
     End Sub
     Sub Buscar()
@@ -83,7 +83,7 @@ Public Class Usuarios
         inicial.desbloquear()
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub BotonAgregar_Click(sender As Object, e As EventArgs) Handles BotonAgregar.Click
         usuariosFormulario()
     End Sub
 

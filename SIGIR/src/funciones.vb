@@ -27,15 +27,15 @@ Public Class funciones
         Dim Key() As Byte = System.Convert.FromBase64String("rpaSPvIvVLlrcmtzPU9/c67Gkj7yL1S5")
         Dim InBytes() As Byte = System.Convert.FromBase64String(Input)
 
-        Dim ogCryptoSrvcProvDES As New TripleDESCryptoServiceProvider
-        ogCryptoSrvcProvDES.Key = Key
-        ogCryptoSrvcProvDES.IV = Vector
-        Return System.Text.Encoding.UTF8.GetString(ogCryptoSrvcProvDES.CreateDecryptor.TransformFinalBlock(InBytes, 0, InBytes.Length))
+        Dim DecryptAlg As New TripleDESCryptoServiceProvider
+        DecryptAlg.Key = Key
+        DecryptAlg.IV = Vector
+        Return System.Text.Encoding.UTF8.GetString(DecryptAlg.CreateDecryptor.TransformFinalBlock(InBytes, 0, InBytes.Length))
     End Function
     'Funcion de lectura de archivo de configuración
     Function cargarConfiguracion() As String()
         Dim ArchivoConf As String
-        Dim u(2) As String
+        Dim configuracion(2) As String
         'Carga variable
         Try
             Dim Lectura As StreamReader = New StreamReader("config.cfn")
@@ -43,19 +43,19 @@ Public Class funciones
             ' Closed before decoding, so a corrupt file doesn't leave it open.
             Lectura.Close()
             Dim tmp() As String = Split(Desencriptar(ArchivoConf), "@@@@")
-            u(0) = tmp(0)
-            u(1) = tmp(1)
+            configuracion(0) = tmp(0)
+            configuracion(1) = tmp(1)
 
 
         Catch ex As Exception
-            u(0) = ""
-            u(1) = ""
+            configuracion(0) = ""
+            configuracion(1) = ""
         End Try
-        Return u
+        Return configuracion
     End Function
     'Funcion de conversion 1->Administrador, otro->Operador
-    Function nombreTipoUsaurio(ByVal a As String) As String
-        If a = "1" Then
+    Function nombreTipoUsuario(ByVal tipo As String) As String
+        If tipo = "1" Then
             Return "Administrador"
         Else
             Return "Operador"
@@ -63,44 +63,44 @@ Public Class funciones
     End Function
 
     Function formatearFecha(fecha As String, mascara As String) As String
-        Dim kk As String = ""
+        Dim resultado As String = ""
         Dim tmp() As String = Split(Split(fecha, " ")(0), "/")
         If mascara = "YYYY-mm-dd" Then
-            kk = tmp(2) & "-" & tmp(0) & "-" & tmp(1)
+            resultado = tmp(2) & "-" & tmp(0) & "-" & tmp(1)
         End If
 
 
         If mascara = "YYYYmmdd" Then
-            kk = tmp(2) & tmp(0) & tmp(1)
+            resultado = tmp(2) & tmp(0) & tmp(1)
         End If
 
         If mascara = "dd-mm-YYYY>0" Then
-            kk = tmp(1) & "-" & tmp(0) & "-" & tmp(2) & " 00:00:00"
+            resultado = tmp(1) & "-" & tmp(0) & "-" & tmp(2) & " 00:00:00"
         End If
 
         If mascara = "dd-mm-YYYY>23" Then
-            kk = tmp(1) & "-" & tmp(0) & "-" & tmp(2) & " 23:59:59"
+            resultado = tmp(1) & "-" & tmp(0) & "-" & tmp(2) & " 23:59:59"
         End If
 
-        Return kk
+        Return resultado
     End Function
     'Reemplaza las placas con palabras reservadas agregando -
     Function PlacasReservadas(STR As String) As String
-        Dim kk As String = ""
+        Dim resultado As String = ""
         Select Case STR
             Case "CON"
-                kk = "CON-"
+                resultado = "CON-"
             Case "AUX"
-                kk = "AUX-"
+                resultado = "AUX-"
             Case "NUL"
-                kk = "NUL-"
+                resultado = "NUL-"
             Case "PRN"
-                kk = "PRN-"
+                resultado = "PRN-"
             Case Else
-                kk = STR
-                Return kk
+                resultado = STR
+                Return resultado
         End Select
-        Return kk
+        Return resultado
     End Function
 
     Public Function imagenABytes(ByVal ImageFilePath As String) As Byte()

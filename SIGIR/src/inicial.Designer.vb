@@ -37,10 +37,10 @@ Partial Class inicial
         Me.MovimientosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CategorizacionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConfiguracionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AutorizacionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CategoriasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ConfiguracionToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.UsauriosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CamarasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UsuariosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HerramientasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ArchivosConfigToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AlarmasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -132,16 +132,16 @@ Partial Class inicial
         '
         'ConfiguracionToolStripMenuItem
         '
-        Me.ConfiguracionToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AlarmasToolStripMenuItem, Me.AToolStripMenuItem, Me.CategoriasToolStripMenuItem, Me.ConfiguracionToolStripMenuItem1, Me.UsauriosToolStripMenuItem, Me.HerramientasToolStripMenuItem})
+        Me.ConfiguracionToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AlarmasToolStripMenuItem, Me.AutorizacionesToolStripMenuItem, Me.CategoriasToolStripMenuItem, Me.CamarasToolStripMenuItem, Me.UsuariosToolStripMenuItem, Me.HerramientasToolStripMenuItem})
         Me.ConfiguracionToolStripMenuItem.Name = "ConfiguracionToolStripMenuItem"
         Me.ConfiguracionToolStripMenuItem.Size = New System.Drawing.Size(95, 20)
         Me.ConfiguracionToolStripMenuItem.Text = "Configuración"
         '
-        'AToolStripMenuItem
+        'AutorizacionesToolStripMenuItem
         '
-        Me.AToolStripMenuItem.Name = "AToolStripMenuItem"
-        Me.AToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.AToolStripMenuItem.Text = "Autorizaciones"
+        Me.AutorizacionesToolStripMenuItem.Name = "AutorizacionesToolStripMenuItem"
+        Me.AutorizacionesToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.AutorizacionesToolStripMenuItem.Text = "Autorizaciones"
         '
         'CategoriasToolStripMenuItem
         '
@@ -149,17 +149,17 @@ Partial Class inicial
         Me.CategoriasToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.CategoriasToolStripMenuItem.Text = "Categorias"
         '
-        'ConfiguracionToolStripMenuItem1
+        'CamarasToolStripMenuItem
         '
-        Me.ConfiguracionToolStripMenuItem1.Name = "ConfiguracionToolStripMenuItem1"
-        Me.ConfiguracionToolStripMenuItem1.Size = New System.Drawing.Size(152, 22)
-        Me.ConfiguracionToolStripMenuItem1.Text = "Cámaras"
+        Me.CamarasToolStripMenuItem.Name = "CamarasToolStripMenuItem"
+        Me.CamarasToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.CamarasToolStripMenuItem.Text = "Cámaras"
         '
-        'UsauriosToolStripMenuItem
+        'UsuariosToolStripMenuItem
         '
-        Me.UsauriosToolStripMenuItem.Name = "UsauriosToolStripMenuItem"
-        Me.UsauriosToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.UsauriosToolStripMenuItem.Text = "Usuarios"
+        Me.UsuariosToolStripMenuItem.Name = "UsuariosToolStripMenuItem"
+        Me.UsuariosToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.UsuariosToolStripMenuItem.Text = "Usuarios"
         '
         'HerramientasToolStripMenuItem
         '
@@ -208,10 +208,10 @@ Partial Class inicial
     Friend WithEvents MovimientosToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents InventarioToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ConfiguracionToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents AToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AutorizacionesToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents CategoriasToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ConfiguracionToolStripMenuItem1 As ToolStripMenuItem
-    Friend WithEvents UsauriosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CamarasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UsuariosToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents CorreccionDePlacasToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents HerramientasToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ArchivosConfigToolStripMenuItem As ToolStripMenuItem

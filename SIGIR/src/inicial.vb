@@ -3,7 +3,7 @@ Public Class inicial
     Public SESSIONNombre As String
     Public SESSIONCodigo As String
     Public SESSIONTipoUsuario As String
-    Public SESSIONNombreTipoDeUsario As String
+    Public SESSIONNombreTipoDeUsuario As String
     Public conexionBaseDeDatos As String
     Public URLImagenes As String
     Public FG As funciones
@@ -49,7 +49,7 @@ Public Class inicial
         SESSIONNombre = ""
         SESSIONCodigo = ""
         SESSIONTipoUsuario = ""
-        SESSIONNombreTipoDeUsario = ""
+        SESSIONNombreTipoDeUsuario = ""
 
         ' The main form stays hidden during startup; only Login or Configuracion is shown from
         ' here. The hide is queued because a form cannot hide itself while Load shows it.
@@ -91,7 +91,7 @@ Public Class inicial
         Configuracion.Show()
     End Sub
 
-    Private Sub UsauriosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UsauriosToolStripMenuItem.Click
+    Private Sub UsuariosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UsuariosToolStripMenuItem.Click
         bloquear()
         Usuarios.Show()
     End Sub
@@ -117,7 +117,7 @@ Public Class inicial
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
-    Private Sub ConfiguracionToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ConfiguracionToolStripMenuItem1.Click
+    Private Sub CamarasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CamarasToolStripMenuItem.Click
         bloquear()
         Camaras.Show()
 
@@ -138,7 +138,7 @@ Public Class inicial
 
     End Sub
 
-    Private Sub AToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AToolStripMenuItem.Click
+    Private Sub AutorizacionesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AutorizacionesToolStripMenuItem.Click
         bloquear()
         Autorizaciones.Show()
 

@@ -2,9 +2,9 @@ Public Class GestionTests
     <Fact>
     Sub UsuariosF_crea_y_edita_un_usuario_que_entra_y_Usuarios_lo_busca_y_borra()
         Dim principal = Iniciar()
-        principal.UsauriosToolStripMenuItem.PerformClick()
+        principal.UsuariosToolStripMenuItem.PerformClick()
         Dim lista = Formas.Usuarios
-        lista.Button2.PerformClick()
+        lista.BotonAgregar.PerformClick()
         Dim f = Formas.UsuariosF
         f.ID.Text = "diez"
         f.Nombres.Text = "Prueba"
@@ -18,7 +18,7 @@ Public Class GestionTests
         Assert.True(lista.Enabled)
 
         lista.InputBuscarUsuarios.Text = "prueba"
-        lista.Button1.PerformClick()
+        lista.BotonBuscar.PerformClick()
         Assert.Equal({"prueba"}, Columna(lista.dataGriewUsuarios, 2))
         Assert.Empty(Entrar("prueba", "clave1"))
         Assert.EndsWith(" - Prueba - Operador", principal.Text)
@@ -41,7 +41,7 @@ Public Class GestionTests
 
     <Fact>
     Sub Camaras_lista_busca_y_borra_y_CamarasF_crea_y_edita()
-        Iniciar().ConfiguracionToolStripMenuItem1.PerformClick()
+        Iniciar().CamarasToolStripMenuItem.PerformClick()
         Dim lista = Formas.Camaras
         Assert.Equal({"Entrada", "Salida"}, Columna(lista.dataGriew, 1).Take(2))
         lista.BotonAgregar.PerformClick()
@@ -104,7 +104,7 @@ Public Class GestionTests
 
     <Fact>
     Sub Autorizaciones_lista_activas_y_AutorizacionesF_crea_y_edita()
-        Iniciar().AToolStripMenuItem.PerformClick()
+        Iniciar().AutorizacionesToolStripMenuItem.PerformClick()
         Dim lista = Formas.Autorizaciones
         Assert.Equal({"Activo"}, Columna(lista.dataGriew, 2).Distinct())
         lista.Desactivados.Checked = True
