@@ -2,13 +2,13 @@ Public Class Configuracion
     Public str As String
     Public estado As Boolean
     Private Sub GuardarConfiguracion_Click(sender As Object, e As EventArgs) Handles GuardarConfiguracion.Click
-        Dim valiadaobligatorios As Boolean = False
+        Dim validaObligatorios As Boolean = False
         ' The port must be a whole number from 1 to 65535.
         Dim numeroPuerto As UShort
         If UShort.TryParse(Puerto.Text, numeroPuerto) And numeroPuerto > 0 Then
-            valiadaobligatorios = True
+            validaObligatorios = True
         End If
-        If valiadaobligatorios Then
+        If validaObligatorios Then
             Dim miStream As IO.StreamWriter
             Try
                 ' This is a relative path, so it resolves against the current working directory.

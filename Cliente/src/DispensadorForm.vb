@@ -31,8 +31,8 @@ Public Class DispensadorForm
         LOGO.Size = New Size(300, 150)
 
         ' A non-empty VIDEO makes the first tick start this presentation.
-        Module1.VIDEO = "presentacion.mp4"
-        Module1.INFO = "......"
+        EstadoPantalla.VIDEO = "presentacion.mp4"
+        EstadoPantalla.INFO = "......"
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Me.WindowState = FormWindowState.Maximized
         ObtenerModulo.Enabled = True
@@ -70,8 +70,8 @@ Public Class DispensadorForm
         If e.newState = 8 Then
 
             ' Clearing VIDEO and INFO here makes the next tick blank the screen.
-            If Module1.VIDEO = "presentacion.mp4" Or INFO = "Mueble Inactivo" Or INFO = "NO HAY CUPO" Then
-                Module1.VIDEO = "" : INFO = ""
+            If EstadoPantalla.VIDEO = "presentacion.mp4" Or INFO = "Mueble Inactivo" Or INFO = "NO HAY CUPO" Then
+                EstadoPantalla.VIDEO = "" : INFO = ""
                 LOGO.Visible = False
                 iniciaPresentacion = True
             Else
@@ -80,7 +80,7 @@ Public Class DispensadorForm
                     BORRARVIDEO()
                     LOGO.BackColor = Color.FromArgb(0, 0, 0)
                     videoActual = ""
-                    Module1.VIDEO = "" : INFO = ""
+                    EstadoPantalla.VIDEO = "" : INFO = ""
                     LOGO.Visible = False
                 Else
                     Me.BackColor = Color.FromArgb(0, 0, 0)
@@ -88,7 +88,7 @@ Public Class DispensadorForm
                     LOGO.BackColor = Color.FromArgb(0, 0, 0)
                     videoActual = ""
                     LOGO.Visible = False
-                    Module1.resetVarBeforVideo = False
+                    EstadoPantalla.resetVarBeforVideo = False
                 End If
             End If
         End If
@@ -99,7 +99,7 @@ Public Class DispensadorForm
         TEXTO.Text = INFO
         ' Focus goes back to the hidden box each second so scanner input always lands there.
         codigoDeBarras.Focus()
-        If Module1.VIDEO = "" Then
+        If EstadoPantalla.VIDEO = "" Then
             Me.BackColor = Color.FromArgb(0, 0, 0)
             BORRARVIDEO()
             LOGO.BackColor = Color.FromArgb(0, 0, 0)
@@ -110,9 +110,9 @@ Public Class DispensadorForm
             LOGO.BackColor = Color.FromArgb(240, 240, 240)
             ' The timer fires every 1000 ms, so playback starts only when the requested video
             ' changes, not on every tick.
-            If videoActual <> Module1.VIDEO Then
-                videoActual = Module1.VIDEO
-                REPRODUCIRVIDEO(Module1.VIDEO)
+            If videoActual <> EstadoPantalla.VIDEO Then
+                videoActual = EstadoPantalla.VIDEO
+                REPRODUCIRVIDEO(EstadoPantalla.VIDEO)
             End If
         End If
     End Sub
@@ -130,7 +130,7 @@ Public Class DispensadorForm
         End If
     End Sub
 
-    Public Sub esribirCodigo(Str As String)
+    Public Sub escribirCodigo(Str As String)
         Try
             ' The file is opened in append mode, so each scan adds a line.
             Dim sw As New IO.StreamWriter("codigo.txt", True)
@@ -162,7 +162,7 @@ Public Class DispensadorForm
     Private Sub CodigoDeBarras_KeyUp(sender As Object, e As KeyEventArgs) Handles codigoDeBarras.KeyUp
     ' An Enter ends each scan; an empty box still writes an empty line.
     If e.KeyCode = Keys.Enter Then
-        esribirCodigo(codigoDeBarras.Text)
+        escribirCodigo(codigoDeBarras.Text)
         codigoDeBarras.Text = ""
         codigo = ""
     End If

@@ -12,7 +12,7 @@ Public Class Inicial
     Public sURLCLAVE As String
     Public sPuertoSalida As String
     Public SERVIDORWEB As String
-    Public USAURIOWEB As String
+    Public USUARIOWEB As String
     Public CLAVEWEB As String
     Public config(6) As String
     Public conectadoAlServidor As Boolean = False
@@ -1289,7 +1289,7 @@ Public Class Inicial
         Tray.ContextMenuStrip = MenuPrincipal
         Tray.Text = "Conectando con el servidor"
 
-        EscoA()
+        esconderVentana()
 
     End Sub
 
@@ -1343,14 +1343,14 @@ Public Class Inicial
         End If
     End Sub
 
-    Sub EscoA()
+    Sub esconderVentana()
         WindowState = FormWindowState.Minimized
         ShowInTaskbar = False
         ' Tray exists only when esconderApp ran, that is with a configured server.
         If Tray IsNot Nothing Then Tray.Visible = True
     End Sub
 
-    Sub MostrarA()
+    Sub mostrarVentana()
         WindowState = FormWindowState.Maximized
         ShowInTaskbar = False
         Tray.Visible = True
@@ -1359,7 +1359,7 @@ Public Class Inicial
 
     Private Sub Inicial_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Minimizing hides the window to the tray instead of the taskbar.
-        If WindowState = FormWindowState.Minimized Then EscoA()
+        If WindowState = FormWindowState.Minimized Then esconderVentana()
     End Sub
 
     Private Sub MenuVisualizacion_Click(sender As Object, e As EventArgs) Handles MenuVisualizacion.Click

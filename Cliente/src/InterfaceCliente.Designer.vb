@@ -31,7 +31,7 @@ Partial Class InterfaceCliente
     Me.Inicial2 = New System.Windows.Forms.Timer(Me.components)
     Me.WebCam = New System.Windows.Forms.Timer(Me.components)
     Me.GuardarConfiguracion = New System.Windows.Forms.Button()
-    Me.Button1 = New System.Windows.Forms.Button()
+    Me.BotonInterfaceGrafica = New System.Windows.Forms.Button()
     Me.SuspendLayout()
     '
     'Inicio
@@ -77,22 +77,22 @@ Partial Class InterfaceCliente
     Me.GuardarConfiguracion.Text = "Configuracion"
     Me.GuardarConfiguracion.UseVisualStyleBackColor = True
     '
-    'Button1
+    'BotonInterfaceGrafica
     '
-    Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.Button1.Location = New System.Drawing.Point(220, 276)
-    Me.Button1.Name = "Button1"
-    Me.Button1.Size = New System.Drawing.Size(202, 58)
-    Me.Button1.TabIndex = 21
-    Me.Button1.Text = "Interface Grafica"
-    Me.Button1.UseVisualStyleBackColor = True
+    Me.BotonInterfaceGrafica.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.BotonInterfaceGrafica.Location = New System.Drawing.Point(220, 276)
+    Me.BotonInterfaceGrafica.Name = "BotonInterfaceGrafica"
+    Me.BotonInterfaceGrafica.Size = New System.Drawing.Size(202, 58)
+    Me.BotonInterfaceGrafica.TabIndex = 21
+    Me.BotonInterfaceGrafica.Text = "Interface Grafica"
+    Me.BotonInterfaceGrafica.UseVisualStyleBackColor = True
     '
     'InterfaceCliente
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
     Me.ClientSize = New System.Drawing.Size(483, 352)
-    Me.Controls.Add(Me.Button1)
+    Me.Controls.Add(Me.BotonInterfaceGrafica)
     Me.Controls.Add(Me.GuardarConfiguracion)
     Me.Controls.Add(Me.LabeEstado)
     Me.Controls.Add(Me.LogTextBox)
@@ -112,5 +112,5 @@ Partial Class InterfaceCliente
   Friend WithEvents Inicial2 As Timer
     Friend WithEvents WebCam As Timer
     Friend WithEvents GuardarConfiguracion As Button
-    Friend WithEvents Button1 As Button
+    Friend WithEvents BotonInterfaceGrafica As Button
 End Class

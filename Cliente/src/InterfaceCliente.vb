@@ -3,7 +3,7 @@ Public Class InterfaceCliente
 
   Dim WithEvents WinSockCliente As New Cliente
   Public FC As New funciones
-  Public sIP, sPuerto, sIDCamara, sURLCamara, sURLCAM, sURLUSUARIO, sURLCLAVE, sPuertoSalida, SERVIDORWEB, USAURIOWEB, CLAVEWEB As String
+  Public sIP, sPuerto, sIDCamara, sURLCamara, sURLCAM, sURLUSUARIO, sURLCLAVE, sPuertoSalida, SERVIDORWEB, USUARIOWEB, CLAVEWEB As String
   Public config(6) As String
   Public conectadoAlServidor As Boolean = False
   Public esperaDelServidor, esperadeCopiarFotos, esperaDelServidorArchivos, esperaDelServidorWEB As Boolean
@@ -26,8 +26,8 @@ Public Class InterfaceCliente
       CargarConfig()
     End If
     ' The display window opens in both branches, whether or not a connection was attempted.
-    Dim myForm1 As New DispensadorForm
-    myForm1.Show()
+    Dim pantalla As New DispensadorForm
+    pantalla.Show()
   End Sub
 
     ''' <summary>
@@ -175,7 +175,7 @@ Public Class InterfaceCliente
       Tray.Icon = My.Resources.favicon
       Tray.ContextMenuStrip = MenuPrincipal
       Tray.Text = "Conectando con el servidor"
-      EscoA()
+      esconderVentana()
     End Sub
   Public Sub CargarConfig()
     Inicio.Start()
@@ -216,13 +216,13 @@ Public Class InterfaceCliente
             LogTextBox.Text = Str
         End If
     End Sub
-  Public Sub EscoA()
+  Public Sub esconderVentana()
       Me.WindowState = FormWindowState.Minimized
       Me.ShowInTaskbar = False
       ' Without a configured IP there is no tray icon to show.
       If Tray IsNot Nothing Then Tray.Visible = True
   End Sub
-  Public Sub MostrarA()
+  Public Sub mostrarVentana()
       Me.WindowState = FormWindowState.Maximized
       Me.ShowInTaskbar = False
       Tray.Visible = True
@@ -233,7 +233,7 @@ Public Class InterfaceCliente
   ''' </summary>
   Private Sub InterfaceCliente_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.SizeChanged
     If Me.WindowState = FormWindowState.Minimized Then
-      EscoA()
+      esconderVentana()
     End If
   End Sub
 
@@ -345,8 +345,8 @@ Public Class InterfaceCliente
     ConFig.Show()
   End Sub
 
-  Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-    Dim myForm As Form = New DispensadorForm
-    myForm.Show()
+  Private Sub BotonInterfaceGrafica_Click(sender As Object, e As EventArgs) Handles BotonInterfaceGrafica.Click
+    Dim pantalla As Form = New DispensadorForm
+    pantalla.Show()
   End Sub
 End Class

@@ -5,7 +5,7 @@ Public Class ClienteTests
         Dim inicio = Global.Cliente.My.MyProject.Forms.Inicial
         Mostrar(inicio)
         Dim f = Application.OpenForms.OfType(Of Configuracion).Single()
-        ' Without a server there is no tray icon: minimizing (which reaches EscoA under a window
+        ' Without a server there is no tray icon: minimizing (which reaches esconderVentana under a window
         ' manager) and closing still work, and closing runs cerrarCliente.bat.
         inicio.WindowState = FormWindowState.Minimized
         Application.DoEvents()

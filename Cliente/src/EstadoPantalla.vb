@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Shared display state, written by the command handler in InterfaceCliente.
 ''' </summary>
-Module Module1
+Module EstadoPantalla
     Public VIDEOENPROGRESO As Boolean = False
     Public MUEBLEACTIVADO As Boolean = True
     Public INFO As String
