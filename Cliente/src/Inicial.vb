@@ -150,7 +150,6 @@ Public Class Inicial
         ' reply at all goes to the server.
         retorno = DLclass.CommClose(ComHandle)
 
-        Dim entregadovalue As String = ""
         If retorno = 0 Then
             iniciarDLL(PORT) ' reiniciar coneccion y motor
         End If
@@ -184,8 +183,8 @@ Public Class Inicial
             rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
             ' A nonzero rc or the negative reply type 4E is a failure. Hex returns uppercase digits
             ' without padding, so every comparison must use that form.
-            If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-                MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+            If rc <> 0 Or Hex(replyType) = "4E" Then
+                MerrD = "Error enviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
                 errD = True
             Else
                 MerrD = ""
@@ -222,8 +221,8 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-            MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+        If rc <> 0 Or Hex(replyType) = "4E" Then
+            MerrD = "Error enviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
             errD = True
         Else
             MerrD = ""
@@ -256,8 +255,8 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-            MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+        If rc <> 0 Or Hex(replyType) = "4E" Then
+            MerrD = "Error enviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
             errD = True
         Else
             MerrD = ""
@@ -289,13 +288,13 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-            MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+        If rc <> 0 Or Hex(replyType) = "4E" Then
+            MerrD = "Error enviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
             errD = True
         Else
             ' Twelve reply bytes go out as unpadded hex, each followed by a comma, so bytes 30 and
             ' 0A give "30,A," and the text ends with an empty field after the last comma.
-            MerrD = Hex(rData(0)).ToString & "," & Hex(rData(1)).ToString & "," & Hex(rData(2)).ToString & "," & Hex(rData(3)).ToString & "," & Hex(rData(4)).ToString & "," & Hex(rData(5)).ToString & "," & Hex(rData(6)).ToString & "," & Hex(rData(7)).ToString & "," & Hex(rData(8)).ToString & "," & Hex(rData(9)).ToString & "," & Hex(rData(10)).ToString & "," & Hex(rData(11)).ToString & ","
+            MerrD = Hex(rData(0)) & "," & Hex(rData(1)) & "," & Hex(rData(2)) & "," & Hex(rData(3)) & "," & Hex(rData(4)) & "," & Hex(rData(5)) & "," & Hex(rData(6)) & "," & Hex(rData(7)) & "," & Hex(rData(8)) & "," & Hex(rData(9)) & "," & Hex(rData(10)) & "," & Hex(rData(11)) & ","
         End If
 
         '' resultado 
@@ -328,8 +327,8 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-            MerrD = "Error Senviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+        If rc <> 0 Or Hex(replyType) = "4E" Then
+            MerrD = "Error Senviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
             errD = True
         Else
             MerrD = ""
@@ -368,17 +367,17 @@ Public Class Inicial
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
 
-        If Hex(replyType).ToString = "50" And rc = 0 Then
+        If Hex(replyType) = "50" And rc = 0 Then
 
-            If Hex(rData(0)).ToString = "4D" Then
+            If Hex(rData(0)) = "4D" Then
 
                 ' rData(0) has just been checked to be &H4D (77), so the loop runs 78 times over
                 ' rData(4) to rData(81). Zero bytes are skipped and the rest are appended as
                 ' unpadded hex, so bytes 04 00 A1 give "4A1".
                 For i As Integer = 0 To rData(0)
-                    If Int(rData(i + 4)) <> 0 Then
+                    If rData(i + 4) <> 0 Then
 
-                        entregadovalue += Hex(rData(i + 4)).ToString
+                        entregadovalue += Hex(rData(i + 4))
                     End If
                 Next
                 numero = entregadovalue
@@ -408,23 +407,23 @@ Public Class Inicial
                 code = &H60
                 subcode = &H33
                 rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-                If Hex(replyType).ToString = "50" Then
+                If Hex(replyType) = "50" Then
                     ' Type comes back as the reply length, and the last two reply bytes form the
                     ' status. Hex does not pad, so bytes 90 and 00 give "90" & "0" = "900". A
                     ' reply shorter than two bytes makes the index negative and throws. This
                     ' routine has no Try, so in that case no AC reply is sent.
-                    Dim value As String = Hex(rData(Type - 2)).ToString & Hex(rData(Type - 1)).ToString
+                    Dim value As String = Hex(rData(Type - 2)) & Hex(rData(Type - 1))
                     If rc = 0 And value = "900" Then
                         MerrD = "Check Pass OK"
 
                     Else
 
-                        MerrD = "Error auteticando  en la tarjeta PASSS = " + My.Settings.ClaveTarjetas.Substring(0, 2) + My.Settings.ClaveTarjetas.Substring(3, 2) + My.Settings.ClaveTarjetas.Substring(6, 2) + My.Settings.ClaveTarjetas.Substring(9, 2) + My.Settings.ClaveTarjetas.Substring(12, 2) + My.Settings.ClaveTarjetas.Substring(15, 2) & " Type= " & Hex(replyType).ToString & ", len = " & Type.ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString & "> " & value
+                        MerrD = "Error auteticando  en la tarjeta PASSS = " + My.Settings.ClaveTarjetas.Substring(0, 2) + My.Settings.ClaveTarjetas.Substring(3, 2) + My.Settings.ClaveTarjetas.Substring(6, 2) + My.Settings.ClaveTarjetas.Substring(9, 2) + My.Settings.ClaveTarjetas.Substring(12, 2) + My.Settings.ClaveTarjetas.Substring(15, 2) & " Type= " & Hex(replyType) & ", len = " & Type & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2 & "> " & value
                         errD = True
                     End If
                 Else
 
-                    MerrD = "Error con el comando autenticando = " + My.Settings.ClaveTarjetas.Substring(0, 2) + My.Settings.ClaveTarjetas.Substring(3, 2) + My.Settings.ClaveTarjetas.Substring(6, 2) + My.Settings.ClaveTarjetas.Substring(9, 2) + My.Settings.ClaveTarjetas.Substring(12, 2) + My.Settings.ClaveTarjetas.Substring(15, 2) & " Type= " & Hex(replyType).ToString & ", len = " & Type.ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString
+                    MerrD = "Error con el comando autenticando = " + My.Settings.ClaveTarjetas.Substring(0, 2) + My.Settings.ClaveTarjetas.Substring(3, 2) + My.Settings.ClaveTarjetas.Substring(6, 2) + My.Settings.ClaveTarjetas.Substring(9, 2) + My.Settings.ClaveTarjetas.Substring(12, 2) + My.Settings.ClaveTarjetas.Substring(15, 2) & " Type= " & Hex(replyType) & ", len = " & Type & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2
 
                     errD = True
 
@@ -444,13 +443,13 @@ Public Class Inicial
                 Exit Sub
             Else
 
-                MerrD = "Error Tipo de Tarjeta  " & "Type= " & Hex(replyType).ToString & "," & Type.ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString
+                MerrD = "Error Tipo de Tarjeta  " & "Type= " & Hex(replyType) & "," & Type & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2
                 errD = True
             End If
 
         Else
 
-            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType).ToString & "," & Type.ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString
+            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType) & "," & Type & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2
             errD = True
         End If
 
@@ -490,7 +489,7 @@ Public Class Inicial
         swData(3) = &H1
         swData(4) = &H1
 
-        Dim PANTEMP As Byte() = New Byte(16) {}
+        Dim PANTEMP As Byte()
 
         ' Codes longer than 16 characters are cut to 16, and characters outside ASCII encode as
         ' "?". The reply still echoes the full, uncut Codigo.
@@ -513,12 +512,10 @@ Public Class Inicial
             swData(5 + index) = PANTEMP(index)
         Next
 
-        Dim entregado As String = ""
-
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
 
-        If Hex(replyType).ToString = "50" Then
-            Dim value As String = Hex(rData(Type - 2)).ToString & Hex(rData(Type - 1)).ToString
+        If Hex(replyType) = "50" Then
+            Dim value As String = Hex(rData(Type - 2)) & Hex(rData(Type - 1))
             If value = "900" Then
                 ' The second write, with swData(3) = 2 and sixteen zero bytes, is sent only after
                 ' the first returned 900.
@@ -526,10 +523,9 @@ Public Class Inicial
                 For index = 0 To 15
                     swData(5 + index) = 0
                 Next
-                entregado = ""
                 rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-                If Hex(replyType).ToString = "50" Then
-                    value = Hex(rData(Type - 2)).ToString & Hex(rData(Type - 1)).ToString
+                If Hex(replyType) = "50" Then
+                    value = Hex(rData(Type - 2)) & Hex(rData(Type - 1))
                     If value = "900" Then
                         MerrD = "OK"
                     Else
@@ -537,7 +533,7 @@ Public Class Inicial
                         errD = True
                     End If
                 Else
-                    MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType).ToString & "," & Hex(rData(0)).ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString & ">"
+                    MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType) & "," & Hex(rData(0)) & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2 & ">"
                     errD = True
                 End If
             Else
@@ -547,7 +543,7 @@ Public Class Inicial
 
         Else
 
-            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType).ToString & "," & Hex(rData(0)).ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString & ">"
+            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType) & "," & Hex(rData(0)) & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2 & ">"
             errD = True
         End If
 
@@ -588,8 +584,8 @@ Public Class Inicial
         Dim cadena As String = ""
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
 
-        If Hex(replyType).ToString = "50" Then
-            Dim value As String = Hex(rData(Type - 2)).ToString & Hex(rData(Type - 1)).ToString
+        If Hex(replyType) = "50" Then
+            Dim value As String = Hex(rData(Type - 2)) & Hex(rData(Type - 1))
 
             If value = "900" Then
 
@@ -598,7 +594,7 @@ Public Class Inicial
                 ' server's fields.
                 For t = 0 To 15
 
-                    cadena = cadena & Convert.ToChar(rData(t)).ToString
+                    cadena = cadena & Convert.ToChar(rData(t))
                 Next
                 MerrD = cadena
 
@@ -609,7 +605,7 @@ Public Class Inicial
 
         Else
 
-            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType).ToString & "," & Hex(rData(0)).ToString & "   , S0= " & s0.ToString & ", S1=" & s1.ToString & ", S2=" & s2.ToString & ">"
+            MerrD = "Error enviando el comando  " & "Type= " & Hex(replyType) & "," & Hex(rData(0)) & "   , S0= " & s0 & ", S1=" & s1 & ", S2=" & s2 & ">"
             errD = True
         End If
 
@@ -639,8 +635,8 @@ Public Class Inicial
         Len = 0
         Type = 0
         rc = DLclass.ExecuteCommand(ComHandle, addr, code, subcode, Len, swData, replyType, s0, s1, s2, Type, rData)
-        If rc <> 0 Or Hex(replyType).ToString = "4E" Then
-            MerrD = "Error enviando el comando  " & Hex(replyType).ToString & " , " & s0.ToString & "," & s1.ToString & "," & s2.ToString
+        If rc <> 0 Or Hex(replyType) = "4E" Then
+            MerrD = "Error enviando el comando  " & Hex(replyType) & " , " & s0 & "," & s1 & "," & s2
             errD = True
         Else
             MerrD = ""
@@ -703,7 +699,7 @@ Public Class Inicial
                 rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, MF, s0, s1, Type, rData)
 
                 ' The second command runs only after the first returned rc 0 and reply type 50.
-                If rc = 0 And Hex(MF).ToString = "50" Then
+                If rc = 0 And Hex(MF) = "50" Then
 
                     code = &H3A
                     subcode = &H30
@@ -717,12 +713,12 @@ Public Class Inicial
                     If rc = 0 Then
                         MerrD = ""
                     Else
-                        MerrD = "Error permitiendo tarjetas " & Hex(MF).ToString & " , " & s0.ToString & "," & s1.ToString
+                        MerrD = "Error permitiendo tarjetas " & Hex(MF) & " , " & s0 & "," & s1
                         errD = True
                     End If
 
                 Else
-                    MerrD = "Error inicializando  " & Hex(MF).ToString & " , " & s0.ToString & "," & s1.ToString
+                    MerrD = "Error inicializando  " & Hex(MF) & " , " & s0 & "," & s1
                     errD = True
                 End If
             Else
@@ -765,10 +761,10 @@ Public Class Inicial
             ' iniciarDLL2 calls s0 and s1.
             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
 
-            If rc = 0 And Hex(s0).ToString = "50" Then
+            If rc = 0 And Hex(s0) = "50" Then
                 MerrD = ""
             Else
-                MerrD = "Error enviando el comando  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                MerrD = "Error enviando el comando  " & Hex(s0) & " , " & s1 & "," & s2
                 errD = True
             End If
 
@@ -807,11 +803,11 @@ Public Class Inicial
             Type = 0
             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
 
-            If rc = 0 And Hex(s0).ToString = "50" Then
+            If rc = 0 And Hex(s0) = "50" Then
                 MerrD = ""
 
             Else
-                MerrD = "Error enviando el comando  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                MerrD = "Error enviando el comando  " & Hex(s0) & " , " & s1 & "," & s2
                 errD = True
             End If
 
@@ -849,12 +845,12 @@ Public Class Inicial
             Type = &H40
 
             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-            If rc = 0 And Hex(s0).ToString = "50" Then
+            If rc = 0 And Hex(s0) = "50" Then
                 ' The reply always carries thirteen fields: byte 0 twice, bytes 1 to 6, then five
                 ' fixed "30" fields. Bytes are unpadded hex, as in GS.
-                MerrD = Hex(rData(0)).ToString & "," & Hex(rData(0)).ToString & "," & Hex(rData(1)).ToString & "," & Hex(rData(2)).ToString & "," & Hex(rData(3)).ToString & "," & Hex(rData(4)).ToString & "," & Hex(rData(5)).ToString & "," & Hex(rData(6)).ToString & ",30,30,30,30,30"
+                MerrD = Hex(rData(0)) & "," & Hex(rData(0)) & "," & Hex(rData(1)) & "," & Hex(rData(2)) & "," & Hex(rData(3)) & "," & Hex(rData(4)) & "," & Hex(rData(5)) & "," & Hex(rData(6)) & ",30,30,30,30,30"
             Else
-                MerrD = "Error obteniendo los sensores  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                MerrD = "Error obteniendo los sensores  " & Hex(s0) & " , " & s1 & "," & s2
                 errD = True
             End If
             If errD Then
@@ -897,14 +893,14 @@ Public Class Inicial
             Dim result As String = ""
 
             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-            If rc = 0 And Hex(s0).ToString = "50" Then
+            If rc = 0 And Hex(s0) = "50" Then
 
-                If Hex(rData(0)).ToString = "4D" Then '' tipo de Tarjeta
+                If Hex(rData(0)) = "4D" Then '' tipo de Tarjeta
                     ' The card number is rData(3) to rData(6) as unpadded hex, so 0A 1B 2C 3D give
                     ' "A1B2C3D" and its length varies.
                     For i = 0 To 3
 
-                        cadena = cadena & Hex(rData(3 + i)).ToString
+                        cadena = cadena & Hex(rData(3 + i))
 
                     Next
 
@@ -927,7 +923,7 @@ Public Class Inicial
                     swData(7) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(12, 2), 16)
                     swData(8) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(15, 2), 16)
                     rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                    If rc = 0 And Hex(s0).ToString = "50" Then
+                    If rc = 0 And Hex(s0) = "50" Then
 
                         '' activamos la tarejta
                         code = &H5A
@@ -939,7 +935,7 @@ Public Class Inicial
                         swData(1) = &H0
                         swData(2) = &H1
                         rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                        If rc = 0 And Hex(s0).ToString = "50" Then
+                        If rc = 0 And Hex(s0) = "50" Then
                             ''  leer  sector 5 
                             code = &H5A
                             subcode = &H33
@@ -949,13 +945,13 @@ Public Class Inicial
                             swData(0) = &H52 '' Read sector
                             swData(1) = &H5 '' sector 5
                             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                            If rc = 0 And Hex(s0).ToString = "50" Then
+                            If rc = 0 And Hex(s0) = "50" Then
 
                                 ''Read card data
 
                                 For t = 1 To 16
 
-                                    sector5 = sector5 & Convert.ToChar(rData(t)).ToString
+                                    sector5 = sector5 & Convert.ToChar(rData(t))
 
                                 Next
 
@@ -968,12 +964,12 @@ Public Class Inicial
                                 swData(0) = &H52 '' Read sector
                                 swData(1) = &H6 '' sector 6
                                 rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                                If rc = 0 And Hex(s0).ToString = "50" Then
+                                If rc = 0 And Hex(s0) = "50" Then
                                     ''Read card data
 
                                     For t = 1 To 16
 
-                                        sector6 = sector6 & Convert.ToChar(rData(t)).ToString
+                                        sector6 = sector6 & Convert.ToChar(rData(t))
 
                                     Next
 
@@ -983,21 +979,21 @@ Public Class Inicial
                                     MerrD = result
 
                                 Else
-                                    MerrD = "Error leyendo tarjeta s6  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                    MerrD = "Error leyendo tarjeta s6  " & Hex(s0) & " , " & s1 & "," & s2
                                     errD = True
                                 End If
                             Else
-                                MerrD = "Error leyendo tarjeta s6  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                MerrD = "Error leyendo tarjeta s6  " & Hex(s0) & " , " & s1 & "," & s2
                                 errD = True
                             End If
 
                         Else
-                            MerrD = "Error check Password  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                            MerrD = "Error check Password  " & Hex(s0) & " , " & s1 & "," & s2
                             errD = True
                         End If
 
                     Else
-                        MerrD = "Error loader Password  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                        MerrD = "Error loader Password  " & Hex(s0) & " , " & s1 & "," & s2
                         errD = True
                     End If
 
@@ -1007,7 +1003,7 @@ Public Class Inicial
 
                 End If
             Else
-                MerrD = "Error activando  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                MerrD = "Error activando  " & Hex(s0) & " , " & s1 & "," & s2
                 errD = True
             End If
 
@@ -1056,12 +1052,12 @@ Public Class Inicial
             Type = 0
 
             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-            If rc = 0 And Hex(s0).ToString = "50" Then
+            If rc = 0 And Hex(s0) = "50" Then
 
-                If Hex(rData(0)).ToString = "4D" Then '' tipo de Tarjeta
+                If Hex(rData(0)) = "4D" Then '' tipo de Tarjeta
                     For i = 0 To 3
 
-                        cadena = cadena + Hex(rData(3 + i)).ToString
+                        cadena = cadena + Hex(rData(3 + i))
                     Next
 
                     ''Loader Vaule key
@@ -1082,7 +1078,7 @@ Public Class Inicial
                     swData(8) = Convert.ToByte("0x" + My.Settings.ClaveTarjetas.Substring(15, 2), 16)
 
                     rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                    If rc = 0 And Hex(s0).ToString = "50" Then
+                    If rc = 0 And Hex(s0) = "50" Then
 
                         '' activamos la tarejta
                         code = &H5A
@@ -1095,7 +1091,7 @@ Public Class Inicial
                         swData(2) = &H1
 
                         rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                        If rc = 0 And Hex(s0).ToString = "50" Then
+                        If rc = 0 And Hex(s0) = "50" Then
 
                             ''write tarjeta 
 
@@ -1125,7 +1121,7 @@ Public Class Inicial
                             swData(17) = &H0
 
                             rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                            If rc = 0 And Hex(s0).ToString = "50" Then
+                            If rc = 0 And Hex(s0) = "50" Then
 
                                 'write
                                 code = &H5A
@@ -1153,29 +1149,29 @@ Public Class Inicial
                                 swData(17) = &H0
 
                                 rc = DLclass2.RS232_ExeCommand(ComHandle2, code, subcode, Len, swData, s0, s1, s2, Type, rData)
-                                If rc = 0 And Hex(s0).ToString = "50" Then
+                                If rc = 0 And Hex(s0) = "50" Then
 
                                     MerrD = ""
 
                                 Else
 
-                                    MerrD = "Error escribiendo tarejta  S6 " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                    MerrD = "Error escribiendo tarejta  S6 " & Hex(s0) & " , " & s1 & "," & s2
                                     errD = True
                                 End If
 
                             Else
 
-                                MerrD = "Error escribiendo tarejta  S5 " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                                MerrD = "Error escribiendo tarejta  S5 " & Hex(s0) & " , " & s1 & "," & s2
                                 errD = True
                             End If
 
                         Else
-                            MerrD = "Error check Password  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                            MerrD = "Error check Password  " & Hex(s0) & " , " & s1 & "," & s2
                             errD = True
                         End If
 
                     Else
-                        MerrD = "Error loader Password  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                        MerrD = "Error loader Password  " & Hex(s0) & " , " & s1 & "," & s2
                         errD = True
                     End If
 
@@ -1185,7 +1181,7 @@ Public Class Inicial
 
                 End If
             Else
-                MerrD = "Error activando  " & Hex(s0).ToString & " , " & s1.ToString & "," & s2.ToString
+                MerrD = "Error activando  " & Hex(s0) & " , " & s1 & "," & s2
                 errD = True
             End If
 
@@ -1404,12 +1400,9 @@ Public Class Inicial
     End Sub
 
     Sub llamarBAT()
-        Dim p = New System.Diagnostics.Process
-
-        Dim ruta As String = "cerrarCliente.bat"
         ' The name is relative, so the batch file is resolved from the current directory. Any
         ' failure to start it is swallowed by the Closing handler.
-        Process.Start(ruta)
+        Process.Start("cerrarCliente.bat")
     End Sub
 
     Private Sub TimerCamaraCategoria_Tick(sender As Object, e As EventArgs)

@@ -280,11 +280,8 @@ Public Class InterfaceCliente
   Public ComHandle As Short = 0
   Public nollamarBAT As Boolean = False
   Sub llamarBAT()
-    Dim miProceso As New Process
-    Dim miBat As String
-    miBat = "cerrarCliente.bat"
     'Arrancamos
-    Process.Start(miBat)
+    Process.Start("cerrarCliente.bat")
   End Sub
   Dim esllamada As Boolean = False
 

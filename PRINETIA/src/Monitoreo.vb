@@ -51,8 +51,7 @@ Public Class Monitoreo
     Public Sub PonerFoto(foto As String, carpeta As String)
         carpeta = inicial.FG.formatearFecha(carpeta, "YYYYmmdd")
         Try
-            Dim direccion As String = ""
-            direccion = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-1.jpg"
+            Dim direccion As String = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-1.jpg"
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)
@@ -65,8 +64,7 @@ Public Class Monitoreo
         ' Each photo is fetched in its own Try, so a missing file leaves that box unchanged
         ' without stopping the others.
         Try
-            Dim direccion As String = ""
-            direccion = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-2.jpg"
+            Dim direccion As String = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-2.jpg"
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)
@@ -78,8 +76,7 @@ Public Class Monitoreo
         End Try
 
         Try
-            Dim direccion As String = ""
-            direccion = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-3.jpg"
+            Dim direccion As String = inicial.URLImagenes + "/" + carpeta + "/" + foto + "-3.jpg"
             Dim Cliente As New WebClient
             Dim Bytes() As Byte = Cliente.DownloadData(direccion)
             Dim mstream As New MemoryStream(Bytes)

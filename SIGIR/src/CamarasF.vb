@@ -26,10 +26,10 @@ Public Class CamarasF
         While lector.Read
 
             ID.Text = idR
-            Nombres.Text = lector.GetString(0).ToString()
+            Nombres.Text = lector.GetString(0)
             ' Tipo 1 loads as "Ingreso" (index 0); any other value loads as "Salida", matching the
             ' 1 and 2 codes written on save.
-            If lector.GetInt32(1).ToString() = "1" Then
+            If lector.GetInt32(1) = 1 Then
                 Tipo.SelectedIndex = 0
             Else
                 Tipo.SelectedIndex = 1

@@ -13,8 +13,8 @@ Public Class CategoriasF
         ID.Enabled = False
         While RegistroSQL.Read
             ID.Text = idR
-            Nombres.Text = RegistroSQL.GetString(0).ToString
-            Descripcion.Text = RegistroSQL.GetString(1).ToString
+            Nombres.Text = RegistroSQL.GetString(0)
+            Descripcion.Text = RegistroSQL.GetString(1)
             Precio.Text = RegistroSQL.GetInt32(3).ToString
         End While
         RegistroSQL.Close()
@@ -73,31 +73,31 @@ Public Class CategoriasF
 
     End Sub
     Private Sub ID_KeyPress(ByVal sender As Object, ByVal evento As System.Windows.Forms.KeyPressEventArgs) Handles ID.KeyPress
-        If evento.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub Nombres_KeyPress(ByVal sender As Object, ByVal evento As System.Windows.Forms.KeyPressEventArgs) Handles Nombres.KeyPress
-        If evento.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub Descripcion_KeyPress(ByVal sender As Object, ByVal evento As System.Windows.Forms.KeyPressEventArgs) Handles Descripcion.KeyPress
-        If evento.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub ORDEN_KeyPress(ByVal sender As Object, ByVal evento As System.Windows.Forms.KeyPressEventArgs)
-        If evento.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub PRECIO_KeyPress(ByVal sender As Object, ByVal evento As System.Windows.Forms.KeyPressEventArgs) Handles Precio.KeyPress
-        If evento.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

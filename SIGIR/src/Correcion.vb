@@ -111,7 +111,7 @@ Public Class Correcion
 
         data = inicial.CN.DataTableQuery(SQL)
 
-        dataGriew.DataSource = (data)
+        dataGriew.DataSource = data
 
 
         ' With no rows the indexer throws, and the empty Catch leaves the previous photo on
@@ -187,9 +187,9 @@ Public Class Correcion
         ' The folder is built from the first 1, 2 and 3 characters, e.g. "ABC123" gives
         ' fotosANPR/A/AB/<PlacasReservadas("ABC")>/. A plate shorter than 3 characters throws, and
         ' the callers' Try blocks swallow it.
-        Dim l1 = (Gplaca).Substring(0, 1)
-        Dim l2 = (Gplaca).Substring(0, 2)
-        Dim l3 = inicial.FG.PlacasReservadas((Gplaca).Substring(0, 3))
+        Dim l1 = Gplaca.Substring(0, 1)
+        Dim l2 = Gplaca.Substring(0, 2)
+        Dim l3 = inicial.FG.PlacasReservadas(Gplaca.Substring(0, 3))
 
         Dim FTPURL = inicial.URLImagenes
 
@@ -275,12 +275,12 @@ Public Class Correcion
 
                 placaPB.SizeMode = PictureBoxSizeMode.CenterImage
 
-                Dim destRect As New Rectangle(0, 0, CInt(pw), CInt(ph))
+                Dim destRect As New Rectangle(0, 0, newWidth, newHeight)
                 Dim destImage As New Bitmap(newWidth, newHeight)
 
                 ' The source rectangle is in pixels of the downloaded bitmap, not of the stretched
                 ' PictureBox.
-                Dim destRect2 As New Rectangle(CInt(w1), CInt(h1), CInt(newWidth), CInt(newHeight))
+                Dim destRect2 As New Rectangle(CInt(w1), CInt(h1), newWidth, newHeight)
 
                 Dim grafico As Graphics = Graphics.FromImage(destImage)
                 grafico.DrawImage(General.Image, destRect, destRect2, GraphicsUnit.Pixel)

@@ -41,8 +41,8 @@ Public Class Login
 
             While lector.Read
                 codigo = lector.GetInt32(0).ToString
-                nombre = lector.GetString(1).ToString
-                usuario = lector.GetString(2).ToString
+                nombre = lector.GetString(1)
+                usuario = lector.GetString(2)
                 tipoUsuario = lector.GetInt32(3).ToString
             End While
 

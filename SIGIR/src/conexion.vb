@@ -54,7 +54,7 @@ Public Class conexion
             cmDB = New SqlCommand(SQL, cnDB)
             cmDB.Parameters.AddRange(parametros)
         Catch ex As Exception
-            MsgBox("Error SQL2:" & ex.Message.ToString & " " & SQL)
+            MsgBox("Error SQL2:" & ex.Message & " " & SQL)
         End Try
 
         Return cmDB.ExecuteReader
@@ -64,7 +64,7 @@ Public Class conexion
         Try
             cmDB = New SqlCommand(SQL, cnDB)
         Catch ex As Exception
-            MsgBox("Error SQL3:" & ex.Message.ToString & " " & SQL)
+            MsgBox("Error SQL3:" & ex.Message & " " & SQL)
         End Try
 
         Return CInt(cmDB.ExecuteScalar)
@@ -78,7 +78,7 @@ Public Class conexion
             cmDB.ExecuteNonQuery()
             run = True
         Catch ex As Exception
-            MsgBox("Error SQL4:" & ex.Message.ToString & " " & SQL)
+            MsgBox("Error SQL4:" & ex.Message & " " & SQL)
             run = False
         End Try
         Return run

@@ -112,7 +112,6 @@ Public Class funciones
             Dim fStream As New System.IO.FileStream(ImageFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim br As New System.IO.BinaryReader(fStream)
             ImageBytes = br.ReadBytes(Convert.ToInt32(numBytes))
-            numBytes = 0
             fStream.Close()
             fStream.Dispose()
             br.Close()
