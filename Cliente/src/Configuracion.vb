@@ -36,25 +36,25 @@ Public Class Configuracion
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub usuario_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub Clave_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub BaseDeDatos_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
@@ -64,49 +64,49 @@ Public Class Configuracion
     ''' the text box.
     ''' </summary>
     Private Sub IP_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles IP.KeyPress
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub puerto_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles Puerto.KeyPress
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub IDCamaraDeSalida_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub URLCamara_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub PuertoApertura_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub SERVIDORFTP_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub USUARIOFTP_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
     Private Sub CLAVEFTP_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

@@ -76,16 +76,16 @@ Public Class DispensadorForm
                 iniciaPresentacion = True
             Else
                 If resetVarBeforVideo = False Then
-                    Me.BackColor = Color.FromArgb(0, 0, 0)
+                    Me.BackColor = Color.Black
                     BORRARVIDEO()
-                    LOGO.BackColor = Color.FromArgb(0, 0, 0)
+                    LOGO.BackColor = Color.Black
                     videoActual = ""
                     EstadoPantalla.VIDEO = "" : INFO = ""
                     LOGO.Visible = False
                 Else
-                    Me.BackColor = Color.FromArgb(0, 0, 0)
+                    Me.BackColor = Color.Black
                     BORRARVIDEO()
-                    LOGO.BackColor = Color.FromArgb(0, 0, 0)
+                    LOGO.BackColor = Color.Black
                     videoActual = ""
                     LOGO.Visible = False
                     EstadoPantalla.resetVarBeforVideo = False
@@ -100,13 +100,13 @@ Public Class DispensadorForm
         ' Focus goes back to the hidden box each second so scanner input always lands there.
         codigoDeBarras.Focus()
         If EstadoPantalla.VIDEO = "" Then
-            Me.BackColor = Color.FromArgb(0, 0, 0)
+            Me.BackColor = Color.Black
             BORRARVIDEO()
-            LOGO.BackColor = Color.FromArgb(0, 0, 0)
+            LOGO.BackColor = Color.Black
             videoActual = ""
             LOGO.Visible = False
         Else
-            Me.BackColor = Color.FromArgb(255, 255, 255)
+            Me.BackColor = Color.White
             LOGO.BackColor = Color.FromArgb(240, 240, 240)
             ' The timer fires every 1000 ms, so playback starts only when the requested video
             ' changes, not on every tick.

@@ -1421,28 +1421,28 @@ Public Class Inicial
 
     Private Sub tipo_KeyPress(sender As System.Object, evento As System.Windows.Forms.KeyPressEventArgs)
         ' Enter is swallowed and sent on as Tab, so it moves focus to the next field.
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub categoria_KeyPress(sender As System.Object, evento As System.Windows.Forms.KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub codigo_KeyPress(sender As System.Object, evento As System.Windows.Forms.KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub Placa_KeyPress(sender As System.Object, evento As System.Windows.Forms.KeyPressEventArgs)
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

@@ -303,28 +303,28 @@ Public Class InterfaceCliente
     ''' Enter moves focus to the next control; Handled keeps the key from being processed as input.
     ''' </summary>
     Private Sub tipo_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = ChrW(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub categoria_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = ChrW(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub codigo_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = ChrW(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If
     End Sub
 
     Private Sub Placa_KeyPress(sender As Object, evento As KeyPressEventArgs)
-        If evento.KeyChar = ChrW(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

@@ -24,7 +24,7 @@ Public Class Configuracion
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles Servidor.KeyPress, BaseDeDatos.KeyPress, usuario.KeyPress, Clave.KeyPress, SERVIDORFTP.KeyPress
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

@@ -71,7 +71,7 @@ Public Class Login
     End Sub
 
     Private Sub InputUsuario_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles InputUsuario.KeyPress
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
 
@@ -80,7 +80,7 @@ Public Class Login
     End Sub
 
     Private Sub InputClave_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles InputClave.KeyPress
-        If evento.KeyChar = Chr(13) Then
+        If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")
         End If

@@ -31,7 +31,7 @@ Module Pantalla
     End Sub
 
     Sub Enter(control As Control)
-        Llamar(control, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Llamar(control, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
     End Sub
 
     Sub Soltar(control As Control, tecla As Keys)
