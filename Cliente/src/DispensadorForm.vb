@@ -75,7 +75,7 @@ Public Class DispensadorForm
                 LOGO.Visible = False
                 iniciaPresentacion = True
             Else
-                If resetVarBeforVideo = False Then
+                If resetVarBeforeVideo = False Then
                     Me.BackColor = Color.Black
                     BORRARVIDEO()
                     LOGO.BackColor = Color.Black
@@ -88,7 +88,7 @@ Public Class DispensadorForm
                     LOGO.BackColor = Color.Black
                     videoActual = ""
                     LOGO.Visible = False
-                    EstadoPantalla.resetVarBeforVideo = False
+                    EstadoPantalla.resetVarBeforeVideo = False
                 End If
             End If
         End If

@@ -5,7 +5,7 @@ Module EstadoPantalla
     Public VIDEOENPROGRESO As Boolean = False
     Public MUEBLEACTIVADO As Boolean = True
     Public INFO As String
-    Public resetVarBeforVideo As Boolean = False
+    Public resetVarBeforeVideo As Boolean = False
     Public DATO1 As String
     Public DATO2 As String
 

@@ -26,7 +26,7 @@ Partial Class InterfaceCliente
     Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(InterfaceCliente))
     Me.Inicio = New System.Windows.Forms.Timer(Me.components)
     Me.LogTextBox = New System.Windows.Forms.TextBox()
-    Me.LabeEstado = New System.Windows.Forms.Label()
+    Me.LabelEstado = New System.Windows.Forms.Label()
     Me.ConectarSocket = New System.Windows.Forms.Timer(Me.components)
     Me.Inicial2 = New System.Windows.Forms.Timer(Me.components)
     Me.WebCam = New System.Windows.Forms.Timer(Me.components)
@@ -46,15 +46,15 @@ Partial Class InterfaceCliente
     Me.LogTextBox.Size = New System.Drawing.Size(457, 229)
     Me.LogTextBox.TabIndex = 0
     '
-    'LabeEstado
+    'LabelEstado
     '
-    Me.LabeEstado.AutoSize = True
-    Me.LabeEstado.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.LabeEstado.Location = New System.Drawing.Point(161, 11)
-    Me.LabeEstado.Name = "LabeEstado"
-    Me.LabeEstado.Size = New System.Drawing.Size(129, 20)
-    Me.LabeEstado.TabIndex = 1
-    Me.LabeEstado.Text = "Interface Grafica"
+    Me.LabelEstado.AutoSize = True
+    Me.LabelEstado.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.LabelEstado.Location = New System.Drawing.Point(161, 11)
+    Me.LabelEstado.Name = "LabelEstado"
+    Me.LabelEstado.Size = New System.Drawing.Size(129, 20)
+    Me.LabelEstado.TabIndex = 1
+    Me.LabelEstado.Text = "Interface Grafica"
     '
     'ConectarSocket
     '
@@ -94,7 +94,7 @@ Partial Class InterfaceCliente
     Me.ClientSize = New System.Drawing.Size(483, 352)
     Me.Controls.Add(Me.BotonInterfaceGrafica)
     Me.Controls.Add(Me.GuardarConfiguracion)
-    Me.Controls.Add(Me.LabeEstado)
+    Me.Controls.Add(Me.LabelEstado)
     Me.Controls.Add(Me.LogTextBox)
     Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
     Me.Name = "InterfaceCliente"
@@ -107,7 +107,7 @@ Partial Class InterfaceCliente
 
   Friend WithEvents Inicio As Timer
   Friend WithEvents LogTextBox As TextBox
-  Friend WithEvents LabeEstado As Label
+  Friend WithEvents LabelEstado As Label
   Friend WithEvents ConectarSocket As Timer
   Friend WithEvents Inicial2 As Timer
     Friend WithEvents WebCam As Timer

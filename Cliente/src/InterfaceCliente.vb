@@ -51,21 +51,21 @@ Public Class InterfaceCliente
             VIDEO = PARAMETROS(1)
             INFO = PARAMETROS(2)
             activarWebCam()
-            resetVarBeforVideo = True
+            resetVarBeforeVideo = True
         End If
         If PARAMETROS(0) = "desactivarMueble" Then
             INFO = ""
             DATO1 = ""
             DATO2 = ""
             VIDEO = ""
-            resetVarBeforVideo = False
+            resetVarBeforeVideo = False
         End If
         If PARAMETROS(0) = "desactivarMueble" Then
             INFO = ""
             DATO1 = ""
             DATO2 = ""
             VIDEO = ""
-            resetVarBeforVideo = False
+            resetVarBeforeVideo = False
         End If
         If PARAMETROS(0) = "INFO" Then
             INFO = PARAMETROS(1)
@@ -77,9 +77,9 @@ Public Class InterfaceCliente
             ' Only the exact, case-sensitive "Si" turns the reset on; any other value turns it
             ' off.
             If PARAMETROS(3) = "Si" Then
-                resetVarBeforVideo = True
+                resetVarBeforeVideo = True
             Else
-                resetVarBeforVideo = False
+                resetVarBeforeVideo = False
             End If
         End If
 

@@ -32,7 +32,7 @@ Partial Class Configuracion
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Clave = New System.Windows.Forms.TextBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.SERVIDORFTP = New System.Windows.Forms.TextBox()
+        Me.ServidorImagenes = New System.Windows.Forms.TextBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.GuardarConfiguracion = New System.Windows.Forms.Button()
         Me.GroupBox1.SuspendLayout()
@@ -121,13 +121,13 @@ Partial Class Configuracion
         Me.Label5.TabIndex = 9
         Me.Label5.Text = "Servidor de imágenes"
         '
-        'SERVIDORFTP
+        'ServidorImagenes
         '
-        Me.SERVIDORFTP.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SERVIDORFTP.Location = New System.Drawing.Point(170, 149)
-        Me.SERVIDORFTP.Name = "SERVIDORFTP"
-        Me.SERVIDORFTP.Size = New System.Drawing.Size(210, 22)
-        Me.SERVIDORFTP.TabIndex = 10
+        Me.ServidorImagenes.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ServidorImagenes.Location = New System.Drawing.Point(170, 149)
+        Me.ServidorImagenes.Name = "ServidorImagenes"
+        Me.ServidorImagenes.Size = New System.Drawing.Size(210, 22)
+        Me.ServidorImagenes.TabIndex = 10
         '
         'GroupBox1
         '
@@ -146,7 +146,7 @@ Partial Class Configuracion
         Me.GroupBox1.Controls.Add(Me.Label4)
         Me.GroupBox1.Controls.Add(Me.Clave)
         Me.GroupBox1.Controls.Add(Me.Label5)
-        Me.GroupBox1.Controls.Add(Me.SERVIDORFTP)
+        Me.GroupBox1.Controls.Add(Me.ServidorImagenes)
         '
         'GuardarConfiguracion
         '
@@ -184,7 +184,7 @@ Partial Class Configuracion
     Friend WithEvents Label4 As Label
     Friend WithEvents Clave As TextBox
     Friend WithEvents Label5 As Label
-    Friend WithEvents SERVIDORFTP As TextBox
+    Friend WithEvents ServidorImagenes As TextBox
     Friend WithEvents GroupBox1 As GroupBox
     Friend WithEvents GuardarConfiguracion As Button
 End Class

@@ -4,10 +4,10 @@
 ''' </summary>
 Public Class Configuracion
     Private Sub GuardarConfiguracion_Click(sender As Object, e As EventArgs) Handles GuardarConfiguracion.Click
-        If Servidor.Text <> "" And BaseDeDatos.Text <> "" And usuario.Text <> "" And Clave.Text <> "" And SERVIDORFTP.Text <> "" Then
+        If Servidor.Text <> "" And BaseDeDatos.Text <> "" And usuario.Text <> "" And Clave.Text <> "" And ServidorImagenes.Text <> "" Then
             Try
                 Dim cadena As String = "Data Source=" & Servidor.Text & ";Initial Catalog=" & BaseDeDatos.Text & ";User ID=" & usuario.Text & ";Password=" & Clave.Text
-                IO.File.WriteAllText("config.cfn", inicial.FG.Encriptar(cadena & "@@@@" & SERVIDORFTP.Text))
+                IO.File.WriteAllText("config.cfn", inicial.FG.Encriptar(cadena & "@@@@" & ServidorImagenes.Text))
                 MsgBox("Configuración guardada exitosamente, vuelva a iniciar el programa")
             Catch ex As Exception
                 MsgBox("Imposible crear el archivo config.cfn")
@@ -23,7 +23,7 @@ Public Class Configuracion
     Private Sub Configuracion_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
-    Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles Servidor.KeyPress, BaseDeDatos.KeyPress, usuario.KeyPress, Clave.KeyPress, SERVIDORFTP.KeyPress
+    Private Sub Servidor_KeyPress(sender As Object, evento As KeyPressEventArgs) Handles Servidor.KeyPress, BaseDeDatos.KeyPress, usuario.KeyPress, Clave.KeyPress, ServidorImagenes.KeyPress
         If evento.KeyChar = ChrW(Keys.Enter) Then
             evento.Handled = True
             SendKeys.Send("{TAB}")

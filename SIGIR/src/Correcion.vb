@@ -191,8 +191,6 @@ Public Class Correcion
         Dim l2 = Gplaca.Substring(0, 2)
         Dim l3 = inicial.FG.PlacasReservadas(Gplaca.Substring(0, 3))
 
-        Dim FTPURL = inicial.URLImagenes
-
 
         carpeta = "fotosANPR/" & l1 & "/" & l2 & "/" & l3 & "/"
 
@@ -247,9 +245,9 @@ Public Class Correcion
         Try
 
 
-            Dim rutaFT = FTPURL + "/" + carpeta & Gplaca & "-" & ext & ".jpg"
+            Dim rutaFoto = inicial.URLImagenes + "/" + carpeta & Gplaca & "-" & ext & ".jpg"
             Dim webClient As New System.Net.WebClient
-            Dim result As Byte() = webClient.DownloadData(rutaFT)
+            Dim result As Byte() = webClient.DownloadData(rutaFoto)
             Dim ms As New System.IO.MemoryStream(result)
 
             General.SizeMode = PictureBoxSizeMode.CenterImage
@@ -399,7 +397,6 @@ Public Class Correcion
         Dim salida = ""
 
 
-        Dim ftp_server = inicial.URLImagenes
         Dim ext = "1"
         If TIPO = "Ingreso" Then
             ext = "1"
@@ -407,7 +404,7 @@ Public Class Correcion
             ext = "2"
         End If
         Try
-            Dim uri As String = ftp_server + "/cambiarPlaca.php?nombre=" & placa2 & "&nombreAnterior=" & placa1 & "&tipo=" & ext
+            Dim uri As String = inicial.URLImagenes + "/cambiarPlaca.php?nombre=" & placa2 & "&nombreAnterior=" & placa1 & "&tipo=" & ext
 
             Dim req As System.Net.WebRequest
             Dim rsp As System.Net.WebResponse

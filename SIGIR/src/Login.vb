@@ -1,15 +1,15 @@
 Imports System.Data.SqlClient
 Public Class Login
     ' Boolean para definir si el usuario se logueo o no 
-    Public log As Boolean
+    Public logueado As Boolean
     Public usuariosEncontrados As Int32
     Private Sub Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        log = False
+        logueado = False
         InputUsuario.Text = My.Settings.usuarioPorDefecto
         InputClave.Text = My.Settings.clavePorDefecto
     End Sub
     Private Sub Login_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If log = False And e.CloseReason <> CloseReason.ApplicationExitCall Then
+        If logueado = False And e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub
@@ -55,7 +55,7 @@ Public Class Login
                 inicial.SESSIONNombre = nombre
                 inicial.SESSIONNombreTipoDeUsuario = tipoUsuario
                 inicial.SESSIONNombreTipoDeUsuario = inicial.FG.nombreTipoUsuario(tipoUsuario)
-                log = True
+                logueado = True
                 inicial.Visible = True
                 inicial.validarMenus(tipoUsuario)
                 Me.Close()

@@ -98,7 +98,7 @@ Public Class ClienteTests
         Assert.True(Esperar(Function() pantalla.TEXTO.Text = "Bienvenido"))
         Assert.Equal("bienvenida.mp4", pantalla.VIDEO.URL)
         ' The player's end of the video runs the form's end-of-video logic.
-        Assert.True(Esperar(Function() Not resetVarBeforVideo, 10))
+        Assert.True(Esperar(Function() Not resetVarBeforeVideo, 10))
         servidor.Enviar("INFO:Pase")
         Assert.True(Esperar(Function() pantalla.TEXTO.Text = "Pase"))
         servidor.Enviar("desactivarMueble")

@@ -9,7 +9,7 @@ Public Class InicioTests
         f.Servidor.Text = "127.0.0.1," & Environment.GetEnvironmentVariable("PUERTO_SQL")
         f.usuario.Text = "sa"
         f.Clave.Text = "x"
-        f.SERVIDORFTP.Text = URLImagenes
+        f.ServidorImagenes.Text = URLImagenes
         Assert.Equal({"Error: Todos los campos son Obligatorios"}, Mensajes(Sub() f.GuardarConfiguracion.PerformClick()))
         Assert.False(IO.File.Exists("config.cfn"))
 
